@@ -1,0 +1,2 @@
+Partial Class dsVelleTra
+End Class
