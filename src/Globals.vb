@@ -1,10 +1,19 @@
-Imports RenleTro.CabineTRACK.Common
+Imports NorthernApex.CabineTRACK.Common
 
 
 Module Globals
     Private bSQLAuth As Boolean = False
     Private bSendEmailNotifications As Boolean = False
     Private bEnableMonitorThread As Boolean = False
+
+    ''' <summary>
+    ''' The host connection that carries the station status. frmMain2 hands it on when it loads.
+    ''' </summary>
+    Public StationHost As NorthernApex.CabineTRACK.Primewood.HostControl
+
+    Public Sub SetStationIndicators(ByVal Active As Boolean, ByVal Scanning As Boolean, ByVal ReaderConnected As Boolean)
+        If StationHost IsNot Nothing Then StationHost.SetStationStatus(Active, Scanning, ReaderConnected)
+    End Sub
 
 
     ''' <summary>

@@ -95,6 +95,24 @@ Public Class LLRPControl
     NorthernApex.RFID.Impinj.LLRP.MessageFactory.Register()
   End Sub
 
+  ''' <summary>
+  ''' Sets up the event queue, the antenna tables and the stop events for the reader at IPAddress.
+  ''' Start runs the worker that connects to it.
+  ''' </summary>
+  Public Sub New(IPAddress As String)
+    mIPAddress = IPAddress
+    mEventQueue = New NorthernApex.Utility.BlockingQueue(Of CtrlEvent)
+    mAntennaConfig = New SortedList(Of Integer, AntennaConfig)
+    mAntennaControlList = New SortedList(Of Integer, AntennaControl)
+    mTxPowerList = New TransmitPowerTable
+    mRxSensitivityList = New ReceiveSensitivityTable
+    mReadTagStopped = New AutoResetEvent(False)
+    mWriteTagStopped = New AutoResetEvent(False)
+    mKillTagStopped = New AutoResetEvent(False)
+    mWakeupInterval = DEFAULT_WAKEUP_INTERVAL_MS
+    mCurrentState = CtrlState.Idle
+  End Sub
+
   'Possible reader states.
   Public Enum CtrlState
     Idle = 0

@@ -1,11 +1,11 @@
 Option Explicit On
 Option Strict On
 
-Imports RenleTro.Utilities
-Imports RenleTro.RFID
-Imports RenleTro.RFID.EPCglobal.TDS
-Imports RenleTro.CabineTRACK.Lordezo
-Imports RenleTro.CabineTRACK.CALVENEX
+Imports NorthernApex.Utilities
+Imports NorthernApex.RFID
+Imports NorthernApex.RFID.EPCglobal.TDS
+Imports NorthernApex.CabineTRACK.Primewood
+Imports NorthernApex.CabineTRACK.AWC
 
 Public Class PalletGroup
     Protected mBadTagList As New SortedList(Of String, BadTagLineItem)
@@ -237,8 +237,8 @@ Public Class PalletGroup
         End Try
     End Sub
 
-    Public Function ContainsTag(ByVal CALVENEX96Tag As CALVENEX96) As Boolean
-        Return Me.ContainsTag(DirectCast(CALVENEX96Tag, EPCEncoding).GetHexStringFull)
+    Public Function ContainsTag(ByVal AWC96Tag As AWC96) As Boolean
+        Return Me.ContainsTag(DirectCast(AWC96Tag, EPCEncoding).GetHexStringFull)
     End Function
 
     Public Function ContainsTag(ByVal TagIdStr As String) As Boolean
@@ -315,12 +315,12 @@ Public Class PalletGroup
             End If
         End If
 
-        ' The checks run in order: not an CALVENEX96 tag gives 4, mismatched process codes give
+        ' The checks run in order: not an AWC96 tag gives 4, mismatched process codes give
         ' 2, an item not on the pallet gives 3.
-        If NewTag.CALVENEXTag IsNot Nothing Then
+        If NewTag.AWCTag IsNot Nothing Then
 
-            If NewTag.CALVENEXTag.ProcessCodesMatch Then
-                If Me.IsExpectedItem(NewTag.CALVENEXTag.ItemNumber) Then
+            If NewTag.AWCTag.ProcessCodesMatch Then
+                If Me.IsExpectedItem(NewTag.AWCTag.ItemNumber) Then
                     NewTag.ErrorCode = 0
                     Return True
                 Else
@@ -369,7 +369,7 @@ Public Class PalletGroup
             ' True.
             If Not blnIsDuplicate Then
                 Me.mTagList.Add(udTemp.TagID)
-                ItemCode = udTemp.CALVENEXTag.ItemNumber
+                ItemCode = udTemp.AWCTag.ItemNumber
                 ' IsExpectedItem in ValidateTag already checked this same key, so this branch
                 ' runs for every new valid tag.
                 If Me.mPalletLineItems.ContainsKey(ItemCode) Then
@@ -380,9 +380,9 @@ Public Class PalletGroup
 
                     ' These setters append to the line's tag lists rather than replacing an
                     ' entry, and the getters return the first tag added. Each scan therefore
-                    ' adds one entry, while EPCTag and CALVENEXTag keep returning the first.
+                    ' adds one entry, while EPCTag and AWCTag keep returning the first.
                     Me.mPalletLineItems(ItemCode).EPCTag = udTemp.EPCData
-                    Me.mPalletLineItems(ItemCode).CALVENEXTag = udTemp.CALVENEXTag
+                    Me.mPalletLineItems(ItemCode).AWCTag = udTemp.AWCTag
                 End If
 
             End If
@@ -399,7 +399,7 @@ Public Class PalletGroup
                     TagStatus = PalletGroup.ErrorCodeLookUp(udTemp.ErrorCode)
 
                     'check if the tag is either an CALVENEX Tag OR has a tag id (unknown tags always have Tag ID)
-                    If udTemp.CALVENEXTag IsNot Nothing OrElse udTemp.TagID <> String.Empty Then
+                    If udTemp.AWCTag IsNot Nothing OrElse udTemp.TagID <> String.Empty Then
                         If Not Me.mBadTagList.ContainsKey(udTemp.TagID) AndAlso udTemp.TagID <> String.Empty Then
                             Dim btlItem As BadTagLineItem = New BadTagLineItem(udTemp.TagID, TagStatus)
                             btlItem.EPCTag = udTemp.EPCData
@@ -428,12 +428,12 @@ Public Class PalletGroup
         Return blnFlag
     End Function
 
-    Public Function Remove(ByVal CALVENEX96Tag As CALVENEX96, ByVal LocationId As String) As Boolean
-        If CALVENEX96Tag Is Nothing Then
+    Public Function Remove(ByVal AWC96Tag As AWC96, ByVal LocationId As String) As Boolean
+        If AWC96Tag Is Nothing Then
             Return False
         End If
 
-        Dim strTagID As String = DirectCast(CALVENEX96Tag, EPCEncoding).ToString
+        Dim strTagID As String = DirectCast(AWC96Tag, EPCEncoding).ToString
 
         If Not Me.mTagList.Contains(strTagID) Then
             Return False
@@ -443,7 +443,7 @@ Public Class PalletGroup
 
         ' Line items are looked up here by LocationId followed by ItemNumber, so "L1" and
         ' "A100" give the key "L1A100".
-        Dim strKey As String = LocationId + CALVENEX96Tag.ItemNumber
+        Dim strKey As String = LocationId + AWC96Tag.ItemNumber
 
         If Me.mPalletLineItems.ContainsKey(strKey) Then
             ' A line is removed rather than left at zero, so its Expected_Qty also drops out
@@ -462,7 +462,7 @@ Public Class PalletGroup
 
     ''' <summary>
     ''' Keeps the expected lines and their Expected_Qty but drops every read, so the same pallet
-    ''' can be scanned again. Each line's CALVENEX tag list is not cleared, so its CALVENEXTag still
+    ''' can be scanned again. Each line's CALVENEX tag list is not cleared, so its AWCTag still
     ''' returns the earlier tag.
     ''' </summary>
     Public Sub ClearItemQty()
@@ -513,13 +513,13 @@ End Class
 Public Class PortalTagData
     Public EPCData As EPCEncoding = Nothing
     Public ErrorCode As Integer
-    Public CALVENEXTag As CALVENEX96 = Nothing
+    Public AWCTag As AWC96 = Nothing
     Public TagID As String = String.Empty
     Public TID As String = String.Empty
     Public DisplayData As String = String.Empty
 
     ''' <summary>
-    ''' Only CALVENEX96 tags get a TagID and ErrorCode 0. Every other encoding gets ErrorCode 4
+    ''' Only AWC96 tags get a TagID and ErrorCode 0. Every other encoding gets ErrorCode 4
     ''' and an empty TagID.
     ''' </summary>
     Public Sub New(ByVal EPCHexData As String)
@@ -527,16 +527,21 @@ Public Class PortalTagData
 
         ErrorCode = -1
 
-        CALVENEXTag = TryCast(EPCData, CALVENEX96)
+        AWCTag = TryCast(EPCData, AWC96)
 
-        If CALVENEXTag IsNot Nothing Then
-            TagID = DirectCast(CALVENEXTag, EPCEncoding).GetHexStringFull()
-            DisplayData = CALVENEXTag.GetDisplayString
+        If AWCTag IsNot Nothing Then
+            TagID = DirectCast(AWCTag, EPCEncoding).GetHexStringFull()
+            DisplayData = AWCTag.GetDisplayString
             ErrorCode = 0
         Else
             TagID = String.Empty
             ErrorCode = 4
         End If
+    End Sub
+
+    Public Sub New(ByVal EPCHexData As String, ByVal TID As String)
+        Me.New(EPCHexData)
+        Me.TID = TID
     End Sub
 
 End Class
@@ -564,7 +569,7 @@ Public Class PalletLineItem
     Protected mCrtTime As Integer
     Protected mCrtUsr As String
 
-    Protected mCALVENEXTags As List(Of CALVENEX96)
+    Protected mAWCTags As List(Of AWC96)
     Public mEPCTags As List(Of EPCEncoding)
 
     Public Sub New()
@@ -574,7 +579,7 @@ Public Class PalletLineItem
 
     ''' <summary>
     ''' Only this constructor creates the tag lists. After the parameterless one they are
-    ''' Nothing, so EPCTag, CALVENEXTag and ClearItemQty cannot be used on that item.
+    ''' Nothing, so EPCTag, AWCTag and ClearItemQty cannot be used on that item.
     ''' </summary>
     Public Sub New(ByVal ItemCode As String, ByVal ItemBase As RFIDItemBaseRecord, Optional ByVal Qty As Integer = 1)
 
@@ -586,7 +591,26 @@ Public Class PalletLineItem
 
         Me.mExpectedQty = Qty
         Me.mEPCTags = New List(Of EPCEncoding)
-        Me.mCALVENEXTags = New List(Of CALVENEX96)
+        Me.mAWCTags = New List(Of AWC96)
+    End Sub
+
+    ''' <summary>
+    ''' One line of a pallet build file, its fields in the order of the file.
+    ''' </summary>
+    Public Sub New(ByVal ReaSN As String, ByVal SrlNbr As String, ByVal PWItemCode As String, ByVal PWDescription As String,
+                   ByVal ItemCode As String, ByVal Description As String, ByVal Qty As Integer, ByVal PWHomeLocation As String,
+                   ByVal PickLocation As String, ByVal CrtDte As Integer, ByVal CrtTime As Integer, ByVal CrtUser As String)
+        Me.New(ItemCode, Nothing, Qty)
+        Me.mReaSN = ReaSN
+        Me.mSrlNbr = SrlNbr
+        Me.mPWItemCode = PWItemCode
+        Me.mPWDescription = PWDescription
+        Me.mDescription = Description
+        Me.mPWHomeLocation = PWHomeLocation
+        Me.mPickLocation = PickLocation
+        Me.mCrtDte = CrtDte
+        Me.mCrtTime = CrtTime
+        Me.mCrtUsr = CrtUser
     End Sub
 
     Public Property ReaSN As String
@@ -706,13 +730,13 @@ Public Class PalletLineItem
         End Set
     End Property
 
-    Public Property CALVENEXTag As CALVENEX96
+    Public Property AWCTag As AWC96
         Get
             ' Throws when no tag has been added yet.
-            Return mCALVENEXTags(0)
+            Return mAWCTags(0)
         End Get
-        Set(ByVal value As CALVENEX96)
-            mCALVENEXTags.Add(value)
+        Set(ByVal value As AWC96)
+            mAWCTags.Add(value)
         End Set
     End Property
 
@@ -783,7 +807,12 @@ Public Class BadTagLineItem
     Private pError As String
     Private pisCALVENEXTg As Boolean
     Private pEPCTg As EPCEncoding
-    Private pCALVENEXTg As CALVENEX96
+    Private pCALVENEXTg As AWC96
+
+    Public Sub New(ByVal TagId As String, ByVal ErrorMessage As String)
+        Me.pTagID = TagId
+        Me.pError = ErrorMessage
+    End Sub
 
     Public Property TagId As String
         Get
@@ -812,7 +841,7 @@ Public Class BadTagLineItem
         End Set
     End Property
 
-    Public ReadOnly Property isCALVENEXTag As Boolean
+    Public ReadOnly Property isAWCTag As Boolean
         Get
             Return Me.pisCALVENEXTg
         End Get

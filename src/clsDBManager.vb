@@ -1,5 +1,5 @@
 Imports System.Data.Odbc
-Imports RenleTro.Logger
+Imports NorthernApex.Logger
 
 ''' <summary>
 ''' Holds one shared ODBC connection for the whole process, and constructing any instance replaces

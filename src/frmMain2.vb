@@ -206,6 +206,7 @@ Public Class frmMain2
             AddHandler mHostControl.TagObservationStored, AddressOf Host_TagObsStored
 
             mHostControl.Start()
+            Globals.StationHost = mHostControl
             ' reset the station status as it is off
             mHostControl.SetStationStatus(False, False, False)
 
@@ -247,7 +248,7 @@ Public Class frmMain2
 
             ' default the tag scan timeout
             tmrRFIDScanTimeout.Interval = 800
-            Me.lblScanTimeRemainingValue.Text = My.Settings.PalletScanTimer.ToString("0:00:00")
+            Me.lblScanTimeRemainingValue.Text = My.Settings.PalletScanTimer.ToString("h\:mm\:ss")
             bgwRetrieveRFIDTable.RunWorkerAsync()
 
         Catch ex As Exception
@@ -473,7 +474,7 @@ Public Class frmMain2
                 ' lock the pallet ID
                 ChangePortalState(PortalRunState.ScanningForTags)
                 ' and started to scan
-                lblScanTimeRemainingValue.Text = My.Settings.PalletScanTimer.ToString("0:00:00")
+                lblScanTimeRemainingValue.Text = My.Settings.PalletScanTimer.ToString("h\:mm\:ss")
 
                 ' Station indicators are driven only when the system is not running standalone.
                 If Not App.Configuration.RunSystemStandAlone Then
@@ -534,10 +535,10 @@ Public Class frmMain2
 
             If mPalletGroup IsNot Nothing Then
 
-                Me.lblExpectedQty.Text = Me.mPalletGroup.ExpectedCount.ToString("to_write")
-                Me.lblCurOverages.Text = Me.mPalletGroup.OverageCount.ToString("to_write")
-                Me.lblCurShorts.Text = Me.mPalletGroup.ShortageCount.ToString("to_write")
-                Me.lblCurUnexpectedTags.Text = mPalletGroup.UnExpectedCount.ToString("to_write")
+                Me.lblExpectedQty.Text = Me.mPalletGroup.ExpectedCount.ToString()
+                Me.lblCurOverages.Text = Me.mPalletGroup.OverageCount.ToString()
+                Me.lblCurShorts.Text = Me.mPalletGroup.ShortageCount.ToString()
+                Me.lblCurUnexpectedTags.Text = mPalletGroup.UnExpectedCount.ToString()
 
             Else
                 ' default everything to 0
@@ -1321,7 +1322,7 @@ Public Class frmMain2
 
                 ' Update the updated Pallet Scan Time
                 If OldScanDuration <> My.Settings.PalletScanTimer Then
-                    lblScanTimeRemainingValue.Text = My.Settings.PalletScanTimer.ToString("0:00:00")
+                    lblScanTimeRemainingValue.Text = My.Settings.PalletScanTimer.ToString("h\:mm\:ss")
                 End If
 
             End Using
@@ -1344,7 +1345,7 @@ Public Class frmMain2
     Private Sub tmrScanCountDown_Tick(sender As Object, e As EventArgs) Handles tmrScanCountDown.Tick
         Try
 
-            lblScanTimeRemainingValue.Text = mPalletGroup.RemaingScanTime.ToString("0:00:00")
+            lblScanTimeRemainingValue.Text = mPalletGroup.RemaingScanTime.ToString("h\:mm\:ss")
 
         Catch ex As Exception
 
@@ -1427,9 +1428,9 @@ Public Class frmMain2
             ' ResetPalletGroup has just set the group to Nothing unless it failed, so the
             ' setting's value is the one usually shown.
             If mPalletGroup IsNot Nothing Then
-                lblScanTimeRemainingValue.Text = mPalletGroup.RemaingScanTime.ToString("0:00:00")
+                lblScanTimeRemainingValue.Text = mPalletGroup.RemaingScanTime.ToString("h\:mm\:ss")
             Else
-                lblScanTimeRemainingValue.Text = My.Settings.PalletScanTimer.ToString("0:00:00")
+                lblScanTimeRemainingValue.Text = My.Settings.PalletScanTimer.ToString("h\:mm\:ss")
             End If
             ChangePortalState(PortalRunState.WaitForPallet)
 

@@ -17,7 +17,7 @@ Namespace My
         
         <Global.System.Diagnostics.DebuggerStepThroughAttribute()>  _
         Protected Overrides Sub OnCreateMainForm()
-            Me.MainForm = Global.frmMain2
+            Me.MainForm = Global.PalletScanPortal.frmMain2
         End Sub
     End Class
 End Namespace
