@@ -229,6 +229,7 @@ Public Class frmMain2
 
 
             mRFIDCon.Start()
+            UpdateReaderStatusText()
 
             ' The shared connection string is set before the instance at the next step is created.
             clsDBManager.mConnectionString = App.Configuration.HostDBConnectionString
