@@ -1856,6 +1856,11 @@ Public Class LLRPControl
       End If
 
       For Each TRData In TRDList
+        ' Each entry is read on its own, so no result carries over from the entry before it.
+        ReportAccessSpecId = 0
+        WriteOperationResult = Nothing
+        KillOperationResult = Nothing
+        ReadOpSpecResult = Nothing
 
         For Each Param In TRData.SubParameters
           Select Case (Param.Type)
@@ -1956,7 +1961,9 @@ Public Class LLRPControl
 
       Select Case (mCurrentState)
         Case CtrlState.WritingTag, CtrlState.RewritingTag
-          HandleWriteTagRead(EPCTagList)
+          ' A report that carries the write's result answers the write. Only a plain inventory
+          ' report goes on to look for the one tag to write.
+          If (WriteOperationResult Is Nothing) Then HandleWriteTagRead(EPCTagList)
 
         Case CtrlState.ReadingTag
           ' Queued rather than raised here, so RFIDTagsRead fires from HandleEvent after the
