@@ -1,0 +1,88 @@
+Imports System.IO
+
+<TestFixture, Apartment(Threading.ApartmentState.STA)>
+Public Class PalletLoadTests
+
+    Private Shared Function LoadedForm() As frmMain2
+        Dim Main = Ui.LoadMainForm()
+        Assert.That(Ui.WaitFor(Function() Main.txtPortalPalletId.Enabled), [Is].True)
+        Return Main
+    End Function
+
+    Private Shared Sub Enter(Main As frmMain2, PalletId As String)
+        Main.txtPortalPalletId.Text = PalletId
+        Main.txtPortalPalletId.GetType().GetMethod("OnKeyUp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Main.txtPortalPalletId, {New KeyEventArgs(Keys.Enter)})
+    End Sub
+
+    Private Shared Function Grid(Main As frmMain2) As String()
+        Return Main.dgvCartContents.Rows.Cast(Of DataGridViewRow)().Select(Function(r) String.Join(" ", r.Cells.Cast(Of DataGridViewCell)().Take(5).Select(Function(c) c.Value))).ToArray()
+    End Function
+
+    <Test>
+    Public Sub LoadingMergesAnItemsLinesSkipsOtherPalletsAndReportsABadQuantity()
+        Station.Prepare()
+        Dim FilePath = Station.WritePallet("W1234567", "A,2", "A,3", "B,1", "C,x")
+        File.AppendAllLines(FilePath, {"W7654321,SN,PWA,PW desc,D,Desc D,4,H,P,1,1,op"})
+        Dim Main = LoadedForm()
+        Try
+            Enter(Main, "W1234567")
+            Assert.That(Grid(Main), [Is].EqualTo({"A Desc A 5 / 0", "B Desc B 1 / 0"}))
+            Assert.That({Main.lblExpectedQty.Text, Main.lblCurShorts.Text}, [Is].EqualTo({"6", "6"}))
+            Assert.That(Ui.Boxes, [Is].EqualTo({"Input Error: Invalid Item Count in the following Lines: Invalid Item Count in Line: 4, Item Num: C"}))
+            Assert.That(Main.txtPortalPalletId.Enabled, [Is].False)
+            Assert.That(Main.btnPortalStartScan.Enabled, [Is].True)
+
+            Ui.Click(Main.btnClearScreen)
+            Assert.That(Main.dgvCartContents.Rows.Count + Main.dgvBadTags.Rows.Count, [Is].EqualTo(0))
+            Assert.That(Main.lblExpectedQty.Text, [Is].EqualTo("0"))
+            Assert.That(File.Exists(FilePath), [Is].False, "Clear Screen deletes the pallet file")
+            Assert.That(Main.txtPortalPalletId.Enabled AndAlso Main.txtPortalPalletId.Text = "", [Is].True)
+        Finally
+            Ui.Close(Main)
+        End Try
+    End Sub
+
+    <Test>
+    Public Sub AnEmptyIdAMissingFileAndAFileWithoutThePalletEachSayWhy()
+        Station.Prepare()
+        Station.WritePallet("W1111111", "A,1")
+        File.Move(Path.Combine(Station.Folder, "Pallet_W1111111.txt"), Path.Combine(Station.Folder, "Pallet_W2222222.txt"))
+        Dim Main = LoadedForm()
+        Try
+            Enter(Main, " ")
+            Enter(Main, "W3333333")
+            Enter(Main, "W2222222")
+            Assert.That(Ui.Boxes, [Is].EqualTo({"Input Required: Please enter a Pallet Id to continue.",
+                                                "No data: The Pallet Build file could not be located!",
+                                                "No data: No Items Found on Pallet."}))
+            Assert.That(Main.txtPortalPalletId.Enabled, [Is].True)
+        Finally
+            Ui.Close(Main)
+        End Try
+    End Sub
+
+    <Test>
+    Public Sub TheKeypadLoadsAFiveDigitPalletAndRefusesOtherLengths()
+        Station.Prepare()
+        Station.WritePallet("12345", "A,1")
+        Dim Main = LoadedForm()
+        Dim Digits As String = Nothing
+        Ui.DialogHandler = Sub(d)
+                               For Each c In Digits
+                                   Ui.Click(d.Controls.OfType(Of Button)().First(Function(b) b.Text = c))
+                               Next
+                               Ui.Click(d.Controls.OfType(Of Button)().First(Function(b) b.Text = "OK"))
+                           End Sub
+        Try
+            Digits = "1234"
+            Ui.Click(Main.btnKeyPad)
+            Assert.That(Ui.Boxes.Single(), Does.StartWith("Pallet Id Invalid: Pallet Id's must be 5 or 6 Digits."))
+            Digits = "12345"
+            Ui.Click(Main.btnKeyPad)
+            Assert.That(Grid(Main), [Is].EqualTo({"A Desc A 1 / 0"}))
+        Finally
+            Ui.Close(Main)
+        End Try
+    End Sub
+
+End Class
