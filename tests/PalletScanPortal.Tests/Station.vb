@@ -8,10 +8,8 @@ Public Class Station
     Public Const HEADER As String = "PalletID,SerialNumber,PWItem,PWDescription,Item,Description,Quantity,HomeLocation,PickLocation,CreateDate,CreateTime,CreateUser"
 
     Public Shared Sub Prepare(Optional ScanSeconds As Integer = 20)
+        If Directory.Exists(Folder) Then Directory.Delete(Folder, True)
         Directory.CreateDirectory(Folder)
-        For Each f In Directory.GetFiles(Folder)
-            File.Delete(f)
-        Next
         Environment.SetEnvironmentVariable(NorthernApex.RFID.EPCglobal.LLRP.LLRPComm.FIELD_VARIABLE, FieldFile)
         App.Configuration.ItemNumberFileLocation = Folder
         App.Configuration.ReaderIPAdrs = "127.0.0.1"
