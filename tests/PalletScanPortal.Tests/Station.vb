@@ -12,6 +12,9 @@ Public Class Station
         Directory.CreateDirectory(Folder)
         Environment.SetEnvironmentVariable(NorthernApex.RFID.EPCglobal.LLRP.LLRPComm.FIELD_VARIABLE, FieldFile)
         App.Configuration.ItemNumberFileLocation = Folder
+        App.Configuration.StationName = "Station1"
+        App.Configuration.InstalledResourceCode = NorthernApex.Security.EncryptStringSHA256("portal")
+        App.Configuration.VerboseLoggingEnabled = False
         App.Configuration.ReaderIPAdrs = "127.0.0.1"
         App.Configuration.HostIPAddress = "127.0.0.1"
         App.Configuration.RunSystemStandAlone = True

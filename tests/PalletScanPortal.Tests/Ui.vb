@@ -20,15 +20,27 @@ Public Class Ui
         End If
     End Sub
 
+    <ThreadStatic> Private Shared mHandling As HashSet(Of Form)
+
     Private Shared Sub AnswerDialogs(sender As Object, e As EventArgs)
-        For Each Dialog In Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Modal AndAlso f.Visible).ToList()
+        If mHandling Is Nothing Then mHandling = New HashSet(Of Form)
+        For Each Dialog In Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Modal AndAlso f.Visible AndAlso Not mHandling.Contains(f)).ToList()
             Dim Text = BoxText(Dialog)
             If Text IsNot Nothing Then
                 Boxes.Add(Dialog.Text & ": " & Text)
                 Dialog.DialogResult = If(Dialog.AcceptButton IsNot Nothing, DirectCast(Dialog.AcceptButton, Button).DialogResult, DialogResult.OK)
                 If Dialog.DialogResult = DialogResult.None Then Dialog.DialogResult = DialogResult.Yes
             ElseIf DialogHandler IsNot Nothing Then
-                DialogHandler(Dialog)
+                ' Run from the message loop rather than inside this tick, so that the boxes the handler
+                ' opens are answered too.
+                mHandling.Add(Dialog)
+                Dialog.BeginInvoke(New MethodInvoker(Sub()
+                                                         Try
+                                                             DialogHandler(Dialog)
+                                                         Finally
+                                                             mHandling.Remove(Dialog)
+                                                         End Try
+                                                     End Sub))
             Else
                 Dialog.DialogResult = DialogResult.Cancel
             End If
