@@ -1,0 +1,49 @@
+Imports System.Data.Odbc
+
+<TestFixture>
+Public Class DatabaseTests
+    Const CONNECTION As String = "Driver={MariaDB Unicode};Server=127.0.0.1;Database=palletscan;User=palletscan;Password=palletscan;"
+
+    <SetUp>
+    Public Sub Rows()
+        Using Conn As New OdbcConnection(CONNECTION)
+            Conn.Open()
+            Call New OdbcCommand("DELETE FROM tblPalletItems", Conn).ExecuteNonQuery()
+            For Each Row In {({"W1234567", "A", "2"}), ({"W1234567", "B", "1"}), ({"W1234567", "A", "3"}), ({"W7654321", "C", "9"})}
+                Using Insert As New OdbcCommand("INSERT INTO tblPalletItems (PalletId, ItemNumber, Description, Quantity) VALUES (?, ?, ?, ?)", Conn)
+                    Insert.Parameters.AddWithValue("PalletId", Row(0))
+                    Insert.Parameters.AddWithValue("ItemNumber", Row(1))
+                    Insert.Parameters.AddWithValue("Description", "Item " & Row(1))
+                    Insert.Parameters.AddWithValue("Quantity", CInt(Row(2)))
+                    Insert.ExecuteNonQuery()
+                End Using
+            Next
+        End Using
+    End Sub
+
+    <Test>
+    Public Sub TheConnectionTestSaysWhetherTheDatabaseOpens()
+        Dim Missing As New clsDBManager(CONNECTION.Replace("Database=palletscan", "Database=nosuchdb"))
+        Assert.That(clsDBManager.TestDBConnection(), [Is].False)
+        Dim Manager As New clsDBManager(CONNECTION)
+        Assert.That(clsDBManager.TestDBConnection(), [Is].True)
+    End Sub
+
+    <Test>
+    Public Sub APalletsItemsAreReadWithTheQuantitiesOfAnItemMerged()
+        Dim Manager As New clsDBManager(CONNECTION)
+        Dim Items = clsDBManager.daPalletItems.GetByPalletID("W1234567")
+        Assert.That(Items.Select(Function(i) i.PalletId & " " & i.ItemNumber & " " & i.Description & " " & i.Quantity), [Is].EqualTo({"W1234567 A Item A 5", "W1234567 B Item B 1"}))
+        Assert.That(clsDBManager.daPalletItems.GetByPalletID("W0000000"), [Is].Empty)
+    End Sub
+
+    <Test>
+    Public Sub AQueryErrorIsLoggedAndThrownWrapped()
+        Dim Manager As New clsDBManager(CONNECTION)
+        Dim Err = Assert.Throws(Of Exception)(Sub() clsDBManager.daPalletItems.GetRFID01_ByID("SN1"))
+        Assert.That(Err.Message, [Is].EqualTo("Error in tblPalletItems Select by ID"))
+        Assert.That(Err.InnerException, [Is].InstanceOf(Of OdbcException))
+        Assert.That(clsDBManager.Connection.State, [Is].EqualTo(ConnectionState.Closed), "the shared connection is left closed")
+    End Sub
+
+End Class
