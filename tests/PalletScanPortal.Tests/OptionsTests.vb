@@ -71,7 +71,8 @@ Public Class OptionsTests
             Assert.That({Saved.StationName, Saved.ReaderIPAdrs, CStr(Saved.HostPort), CStr(Saved.ReaderTxPower_dBm), CStr(Saved.MaxOverage_Item), CStr(Saved.AWC96_MfrCode), CStr(Saved.AWC96_FilterValue), Saved.Zebra_Com},
                         [Is].EqualTo({"Dock 9", "192.0.2.1", "5151", "25", "2", "3", "2", Port}))
             Assert.That(Form.lblScanTimeRemainingValue.Text, [Is].EqualTo("0:00:45"), "the new scan time shows")
-            Assert.That(Form.lblCurrentShift.Text, Does.Contain(If(Now.TimeOfDay < TimeSpan.FromHours(5), "Shift: 3", If(Now.TimeOfDay < TimeSpan.FromHours(12), "Shift: 1", ""))))
+            Dim Shift = New NorthernApex.CabineTRACK.Primewood.ShiftManager(TimeSpan.FromHours(5), TimeSpan.FromHours(12), TimeSpan.FromHours(20)).StartAt(Now)
+            Assert.That(Form.lblCurrentShift.Text, [Is].EqualTo(String.Format("Shift: {0}  |  Starting: {1}", Shift.Key, Shift.Value)), "the new shift times apply")
             Assert.That(Ui.WaitFor(Function() Form.lblReaderStatus.Text = "Reader: Not Connected"), [Is].True, "the reader restarts at the new address")
 
             Dim Shown As String() = Nothing
@@ -79,7 +80,6 @@ Public Class OptionsTests
             Assert.That(Shown, [Is].EqualTo({"Dock 9", "45", "5151", "05:00", "3", "Kit", Port}))
         Finally
             Ui.Close(Form)
-            Global.PalletScanPortal.My.MySettings.Default.Shift1StartTime = TimeSpan.FromHours(4)
         End Try
     End Sub
 

@@ -21,9 +21,6 @@ Public Class ShiftAndLogTests
     Public Sub TheShiftLabelFollowsTheShiftsAndChangesWhenOneStarts()
         Station.Prepare()
         Dim Settings = Global.PalletScanPortal.My.MySettings.Default
-        Settings.Shift1StartTime = TimeSpan.FromHours(4)
-        Settings.Shift2StartTime = TimeSpan.FromHours(12)
-        Settings.Shift3StartTime = TimeSpan.FromHours(20)
         Dim Main = Ui.LoadMainForm()
         Try
             Dim Expected = New ShiftManager(Settings.Shift1StartTime, Settings.Shift2StartTime, Settings.Shift3StartTime).StartAt(Now)

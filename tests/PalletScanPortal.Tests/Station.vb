@@ -20,7 +20,12 @@ Public Class Station
         App.Configuration.RunSystemStandAlone = True
         App.Configuration.MaxOverage_Item = 0
         App.Configuration.MaxOverage_Pallet = 0
-        Global.PalletScanPortal.My.MySettings.Default.PalletScanTimer = TimeSpan.FromSeconds(ScanSeconds)
+        With Global.PalletScanPortal.My.MySettings.Default
+            .PalletScanTimer = TimeSpan.FromSeconds(ScanSeconds)
+            .Shift1StartTime = TimeSpan.FromHours(4)
+            .Shift2StartTime = TimeSpan.FromHours(12)
+            .Shift3StartTime = TimeSpan.FromHours(20)
+        End With
         AWC96Factory.Register()
     End Sub
 
