@@ -120,21 +120,23 @@ Namespace NorthernApex.RFID.EPCglobal.LLRP
 
         ''' <summary>A spec with an immediate start trigger starts running when it is enabled.</summary>
         Public Function EnableROSpec(Id As UInt32) As Boolean
-            Dim Spec As ROSpec = Nothing
-            SyncLock mLock
-                If Not mROSpecs.TryGetValue(Id, Spec) Then Return False
-            End SyncLock
-            If SubOf(Of ROBoundarySpec)(Spec).ROSpecStartTrigger.TriggerType = ROSpecStartTriggerType.Immediate Then Run(Spec)
-            Return True
+            Dim Spec = FindROSpec(Id)
+            If Spec IsNot Nothing AndAlso SubOf(Of ROBoundarySpec)(Spec).ROSpecStartTrigger.TriggerType = ROSpecStartTriggerType.Immediate Then Run(Spec)
+            Return Spec IsNot Nothing
         End Function
 
         Public Function StartROSpec(Id As UInt32) As Boolean
+            Dim Spec = FindROSpec(Id)
+            If Spec IsNot Nothing Then Run(Spec)
+            Return Spec IsNot Nothing
+        End Function
+
+        Private Function FindROSpec(Id As UInt32) As ROSpec
             Dim Spec As ROSpec = Nothing
             SyncLock mLock
-                If Not mROSpecs.TryGetValue(Id, Spec) Then Return False
+                mROSpecs.TryGetValue(Id, Spec)
             End SyncLock
-            Run(Spec)
-            Return True
+            Return Spec
         End Function
 
         ''' <summary>ID 0 deletes every ROSpec.</summary>

@@ -43,8 +43,7 @@ Public Class HostTests
         Station.SetField(Station.Tag("A", 1), Station.Tag("A", 2), Station.Tag("Q", 3))
         Dim Main = Ui.LoadMainForm()
         Assert.That(Ui.WaitFor(Function() Main.txtPortalPalletId.Enabled), [Is].True)
-        Main.txtPortalPalletId.Text = "W1234567"
-        Main.txtPortalPalletId.GetType().GetMethod("OnKeyUp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Main.txtPortalPalletId, {New KeyEventArgs(Keys.Enter)})
+        Ui.EnterPallet(Main, "W1234567")
         Ui.Click(Main.btnPortalStartScan)
         Assert.That(Ui.WaitFor(Function() Main.lblCurOverages.Text = "1" AndAlso Main.lblCurUnexpectedTags.Text = "1"), [Is].True)
         Ui.Click(Main.btnPortalStartScan)

@@ -9,11 +9,6 @@ Public Class PalletLoadTests
         Return Main
     End Function
 
-    Private Shared Sub Enter(Main As frmMain2, PalletId As String)
-        Main.txtPortalPalletId.Text = PalletId
-        Main.txtPortalPalletId.GetType().GetMethod("OnKeyUp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Main.txtPortalPalletId, {New KeyEventArgs(Keys.Enter)})
-    End Sub
-
     Private Shared Function Grid(Main As frmMain2) As String()
         Return Main.dgvCartContents.Rows.Cast(Of DataGridViewRow)().Select(Function(r) String.Join(" ", r.Cells.Cast(Of DataGridViewCell)().Take(5).Select(Function(c) c.Value))).ToArray()
     End Function
@@ -25,7 +20,7 @@ Public Class PalletLoadTests
         File.AppendAllLines(FilePath, {"W7654321,SN,PWA,PW desc,D,Desc D,4,H,P,1,1,op"})
         Dim Main = LoadedForm()
         Try
-            Enter(Main, "W1234567")
+            Ui.EnterPallet(Main, "W1234567")
             Assert.That(Grid(Main), [Is].EqualTo({"A Desc A 5 / 0", "B Desc B 1 / 0"}))
             Assert.That({Main.lblExpectedQty.Text, Main.lblCurShorts.Text}, [Is].EqualTo({"6", "6"}))
             Assert.That(Ui.Boxes, [Is].EqualTo({"Input Error: Invalid Item Count in the following Lines: Invalid Item Count in Line: 4, Item Num: C"}))
@@ -49,9 +44,9 @@ Public Class PalletLoadTests
         File.Move(Path.Combine(Station.Folder, "Pallet_W1111111.txt"), Path.Combine(Station.Folder, "Pallet_W2222222.txt"))
         Dim Main = LoadedForm()
         Try
-            Enter(Main, " ")
-            Enter(Main, "W3333333")
-            Enter(Main, "W2222222")
+            Ui.EnterPallet(Main, " ")
+            Ui.EnterPallet(Main, "W3333333")
+            Ui.EnterPallet(Main, "W2222222")
             Assert.That(Ui.Boxes, [Is].EqualTo({"Input Required: Please enter a Pallet Id to continue.",
                                                 "No data: The Pallet Build file could not be located!",
                                                 "No data: No Items Found on Pallet."}))

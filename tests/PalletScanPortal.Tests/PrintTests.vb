@@ -15,8 +15,7 @@ Public Class PrintTests
         Dim Main = Ui.LoadMainForm()
         Try
             Assert.That(Ui.WaitFor(Function() Main.txtPortalPalletId.Enabled), [Is].True)
-            Main.txtPortalPalletId.Text = "W1234567"
-            Main.txtPortalPalletId.GetType().GetMethod("OnKeyUp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Main.txtPortalPalletId, {New KeyEventArgs(Keys.Enter)})
+            Ui.EnterPallet(Main, "W1234567")
             Ui.Click(Main.btnPortalStartScan)
             Assert.That(Ui.WaitFor(Function() Main.lblCurOverages.Text = "3" AndAlso Main.lblCurUnexpectedTags.Text = "1"), [Is].True)
             Ui.Click(Main.btnPortalStartScan)

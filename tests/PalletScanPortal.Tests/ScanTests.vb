@@ -12,11 +12,6 @@ Public Class ScanTests
         Return Convert.ToString(Row(Main, Item).Cells(4).Value)
     End Function
 
-    Private Shared Sub EnterPallet(Main As frmMain2, PalletId As String)
-        Main.txtPortalPalletId.Text = PalletId
-        Main.txtPortalPalletId.GetType().GetMethod("OnKeyUp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Main.txtPortalPalletId, {New KeyEventArgs(Keys.Enter)})
-    End Sub
-
     <Test>
     Public Sub ScanCountsEachTagAgainstItsLineAndEndsByTheOverageRules()
         Station.Prepare(ScanSeconds:=6)
@@ -27,7 +22,7 @@ Public Class ScanTests
             Assert.That(Ui.WaitFor(Function() Main.lblReaderStatus.Text = "Reader: Connected"), [Is].True)
             Assert.That(Main.lblReaderStatus.BackColor, [Is].EqualTo(Color.LimeGreen))
             Assert.That(Main.txtPortalPalletId.Enabled, [Is].True)
-            EnterPallet(Main, "W1234567")
+            Ui.EnterPallet(Main, "W1234567")
             Assert.That(Main.btnPortalStartScan.Enabled, [Is].True)
 
             Ui.Click(Main.btnPortalStartScan)

@@ -44,8 +44,7 @@ Public Class ShiftAndLogTests
         File.WriteAllText(Path.Combine(Station.Folder, "Pallet_W1234567.txt"), Station.HEADER & vbNewLine & "W1234567,S,P,D,A,D,1,H,P,notadate,1,op")
         Dim Main = Ui.LoadMainForm()
         Try
-            Main.txtPortalPalletId.Text = "W1234567"
-            Main.txtPortalPalletId.GetType().GetMethod("OnKeyUp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Main.txtPortalPalletId, {New KeyEventArgs(Keys.Enter)})
+            Ui.EnterPallet(Main, "W1234567")
             AppLogger.LogMsg(LogLevel.Info, "information while quiet")
         Finally
             Ui.Close(Main)

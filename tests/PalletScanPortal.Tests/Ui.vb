@@ -82,6 +82,12 @@ Public Class Ui
         Return Main
     End Function
 
+    ''' <summary>Types the pallet ID and presses Enter in the pallet ID box.</summary>
+    Public Shared Sub EnterPallet(Main As frmMain2, PalletId As String)
+        Main.txtPortalPalletId.Text = PalletId
+        Main.txtPortalPalletId.GetType().GetMethod("OnKeyUp", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Main.txtPortalPalletId, {New KeyEventArgs(Keys.Enter)})
+    End Sub
+
     Public Shared Sub Click(Target As Control)
         Target.GetType().GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Target, {EventArgs.Empty})
     End Sub
