@@ -160,7 +160,9 @@ Namespace NorthernApex.RFID.EPCglobal.LLRP
 
         Public Function EnableAccessSpec(Id As UInt32) As Boolean
             SyncLock mLock
-                Return mEnabledAccessSpecs.Add(Id) OrElse True
+                If Not mAccessSpecs.Any(Function(a) a.AccessSpecID = Id) Then Return False
+                mEnabledAccessSpecs.Add(Id)
+                Return True
             End SyncLock
         End Function
 
@@ -210,7 +212,8 @@ Namespace NorthernApex.RFID.EPCglobal.LLRP
             Do
                 For Each Report In InventoryRound(Job, Antenna, Content)
                     If ReportSpec.N = 0 Then
-                        Dim Key = String.Concat(CType(CObj(Report.SubParameters(0)).EPCAsWords, UInt16()).Select(Function(w) w.ToString("X4")))
+                        Dim EPC = Report.SubParameters(0)
+                        Dim Key = String.Concat(If(TypeOf EPC Is EPC96, DirectCast(EPC, EPC96).EPCAsWords, DirectCast(EPC, EPCData).EPCAsWords).Select(Function(w) w.ToString("X4")))
                         If Not Seen.ContainsKey(Key) OrElse Report.SubParameters.Count > Seen(Key).SubParameters.Count Then Seen(Key) = Report
                     Else
                         Send(Job, New List(Of TagReportData) From {Report})
