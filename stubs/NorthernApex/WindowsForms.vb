@@ -72,7 +72,7 @@ Namespace NorthernApex.Windows.Forms
                 Next
                 Box.Controls.Add(New Label With {.Text = Text, .Dock = DockStyle.Fill, .TextAlign = ContentAlignment.MiddleCenter})
                 Box.Controls.Add(Panel)
-                Box.AcceptButton = CType(Panel.Controls(Math.Min(Panel.Controls.Count - 1, Panel.Controls.Count - 1 - (DefaultButton \ &H100))), IButtonControl)
+                Box.AcceptButton = CType(Panel.Controls(Math.Max(0, Panel.Controls.Count - 1 - DefaultButton \ &H100)), IButtonControl)
                 Return Box.ShowDialog()
             End Using
         End Function
