@@ -14,7 +14,7 @@ Public Class ScanTests
 
     <Test>
     Public Sub ScanCountsEachTagAgainstItsLineAndEndsByTheOverageRules()
-        Station.Prepare(ScanSeconds:=6)
+        Station.Prepare(ScanSeconds:=8)
         Station.WritePallet("W1234567", "A,2", "B,1", "C,1")
         Station.SetField(Station.Tag("A", 1), Station.Tag("A", 2), Station.Tag("B", 3), Station.Tag("Z", 4), FOREIGN)
         Dim Main = Ui.LoadMainForm()
