@@ -41,8 +41,7 @@ Public Class HostTests
         App.Configuration.MaxOverage_Pallet = 2
         Station.WritePallet("W1234567", "A,1")
         Station.SetField(Station.Tag("A", 1), Station.Tag("A", 2), Station.Tag("Q", 3))
-        Dim Main = Ui.LoadMainForm()
-        Assert.That(Ui.WaitFor(Function() Main.txtPortalPalletId.Enabled), [Is].True)
+        Dim Main = Ui.WaitingForPallet()
         Ui.EnterPallet(Main, "W1234567")
         Ui.Click(Main.btnPortalStartScan)
         Assert.That(Ui.WaitFor(Function() Main.lblCurOverages.Text = "1" AndAlso Main.lblCurUnexpectedTags.Text = "1"), [Is].True)

@@ -24,17 +24,11 @@ Public Class OptionsTests
         Main.mnuOptions.PerformClick()
     End Sub
 
-    Private Shared Function Main() As frmMain2
-        Dim Form = Ui.LoadMainForm()
-        Assert.That(Ui.WaitFor(Function() Form.txtPortalPalletId.Enabled), [Is].True)
-        Return Form
-    End Function
-
     <Test>
     Public Sub AWrongPasswordOpensViewOnlyAndCancelSkips()
         Station.Prepare()
         mOpened = 0
-        Dim Form = Main()
+        Dim Form = Ui.WaitingForPallet()
         Try
             Dim Editable As Boolean = True
             OpenOptions(Form, "wrong", Sub(o) Editable = o.tabGeneral.Enabled)
@@ -50,7 +44,7 @@ Public Class OptionsTests
     <Test>
     Public Sub SavedOptionsAreWrittenShownAgainAndApplied()
         Station.Prepare()
-        Dim Form = Main()
+        Dim Form = Ui.WaitingForPallet()
         Dim Port As String = Nothing
         Try
             OpenOptions(Form, "portal", Sub(o)
@@ -86,7 +80,7 @@ Public Class OptionsTests
     <Test>
     Public Sub SaveStopsAtAnInvalidFieldAndShowsItsPage()
         Station.Prepare()
-        Dim Form = Main()
+        Dim Form = Ui.WaitingForPallet()
         Try
             Dim Pages As New List(Of String)
             OpenOptions(Form, "portal", Sub(o)
@@ -114,7 +108,7 @@ Public Class OptionsTests
     <Test>
     Public Sub ANewPasswordNeedsTheCurrentOneAndTwoEqualEntries()
         Station.Prepare()
-        Dim Form = Main()
+        Dim Form = Ui.WaitingForPallet()
         Try
             OpenOptions(Form, "portal", Sub(o)
                                             For Each Entry In {({"nope", "dock", "dock"}), ({"portal", "dock", "dick"}), ({"portal", "dock", "dock"})}
@@ -136,7 +130,7 @@ Public Class OptionsTests
     Public Sub TestPingAndTestSqlConnectionReportTheirResult()
         Station.Prepare()
         App.Configuration.VerboseLoggingEnabled = True
-        Dim Form = Main()
+        Dim Form = Ui.WaitingForPallet()
         Try
             OpenOptions(Form, "portal", Sub(o)
                                             o.txtSpeedwayIPAddressValue.Text = "127.0.0.1"

@@ -3,12 +3,6 @@ Imports System.IO
 <TestFixture, Apartment(Threading.ApartmentState.STA)>
 Public Class PalletLoadTests
 
-    Private Shared Function LoadedForm() As frmMain2
-        Dim Main = Ui.LoadMainForm()
-        Assert.That(Ui.WaitFor(Function() Main.txtPortalPalletId.Enabled), [Is].True)
-        Return Main
-    End Function
-
     Private Shared Function Grid(Main As frmMain2) As String()
         Return Main.dgvCartContents.Rows.Cast(Of DataGridViewRow)().Select(Function(r) String.Join(" ", r.Cells.Cast(Of DataGridViewCell)().Take(5).Select(Function(c) c.Value))).ToArray()
     End Function
@@ -18,7 +12,7 @@ Public Class PalletLoadTests
         Station.Prepare()
         Dim FilePath = Station.WritePallet("W1234567", "A,2", "A,3", "B,1", "C,x")
         File.AppendAllLines(FilePath, {"W7654321,SN,PWA,PW desc,D,Desc D,4,H,P,1,1,op"})
-        Dim Main = LoadedForm()
+        Dim Main = Ui.WaitingForPallet()
         Try
             Ui.EnterPallet(Main, "W1234567")
             Assert.That(Grid(Main), [Is].EqualTo({"A Desc A 5 / 0", "B Desc B 1 / 0"}))
@@ -42,7 +36,7 @@ Public Class PalletLoadTests
         Station.Prepare()
         Station.WritePallet("W1111111", "A,1")
         File.Move(Path.Combine(Station.Folder, "Pallet_W1111111.txt"), Path.Combine(Station.Folder, "Pallet_W2222222.txt"))
-        Dim Main = LoadedForm()
+        Dim Main = Ui.WaitingForPallet()
         Try
             Ui.EnterPallet(Main, " ")
             Ui.EnterPallet(Main, "W3333333")
@@ -60,7 +54,7 @@ Public Class PalletLoadTests
     Public Sub TheKeypadLoadsAFiveDigitPalletAndRefusesOtherLengths()
         Station.Prepare()
         Station.WritePallet("12345", "A,1")
-        Dim Main = LoadedForm()
+        Dim Main = Ui.WaitingForPallet()
         Dim Digits As String = Nothing
         Ui.DialogHandler = Sub(d)
                                For Each c In Digits

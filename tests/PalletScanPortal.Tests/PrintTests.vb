@@ -12,9 +12,8 @@ Public Class PrintTests
         App.Configuration.MaxOverage_Item = 1
         Station.WritePallet("W1234567", "A,3", "B,1")
         Station.SetField(Station.Tag("A", 1), Station.Tag("B", 2), Station.Tag("B", 3), Station.Tag("B", 4), Station.Tag("B", 5), Station.Tag("Q", 6))
-        Dim Main = Ui.LoadMainForm()
+        Dim Main = Ui.WaitingForPallet()
         Try
-            Assert.That(Ui.WaitFor(Function() Main.txtPortalPalletId.Enabled), [Is].True)
             Ui.EnterPallet(Main, "W1234567")
             Ui.Click(Main.btnPortalStartScan)
             Assert.That(Ui.WaitFor(Function() Main.lblCurOverages.Text = "3" AndAlso Main.lblCurUnexpectedTags.Text = "1"), [Is].True)

@@ -88,6 +88,13 @@ Public Class Ui
         Main.txtPortalPalletId.GetType().GetMethod("OnKeyUp", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Main.txtPortalPalletId, {New KeyEventArgs(Keys.Enter)})
     End Sub
 
+    ''' <summary>Loads the main form and waits until the reader connects and the pallet ID box opens.</summary>
+    Public Shared Function WaitingForPallet() As frmMain2
+        Dim Main = LoadMainForm()
+        Assert.That(WaitFor(Function() Main.txtPortalPalletId.Enabled), [Is].True, "the reader connects")
+        Return Main
+    End Function
+
     Public Shared Sub Click(Target As Control)
         Target.GetType().GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Target, {EventArgs.Empty})
     End Sub
