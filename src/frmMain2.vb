@@ -1016,6 +1016,7 @@ Public Class frmMain2
                     ' CreateCells gives the row this grid's six cells. Only five values are set,
                     ' so SortOrder stays empty until a scan starts and sets it to 1.
                     DGrow.CreateCells(Me.dgvCartContents)
+                    DGrow.Height = dgvCartContents.RowTemplate.Height
                     DGrow.SetValues(New String() {pli.ItemCode, pli.Description, pli.Expected_Qty.ToString(), _
                                                   "/", UIVal_Overage})
 

@@ -16,6 +16,7 @@ Public Class PalletLoadTests
         Try
             Ui.EnterPallet(Main, "W1234567")
             Assert.That(Grid(Main), [Is].EqualTo({"A Desc A 5 / 0", "B Desc B 1 / 0"}))
+            Assert.That(Main.dgvCartContents.Rows.Cast(Of DataGridViewRow)().Select(Function(r) r.Height), [Is].All.EqualTo(Main.dgvCartContents.RowTemplate.Height))
             Assert.That({Main.lblExpectedQty.Text, Main.lblCurShorts.Text}, [Is].EqualTo({"6", "6"}))
             Assert.That(Ui.Boxes, [Is].EqualTo({"Input Error: Invalid Item Count in the following Lines: Invalid Item Count in Line: 4, Item Num: C"}))
             Assert.That(Main.txtPortalPalletId.Enabled, [Is].False)
