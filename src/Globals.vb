@@ -35,7 +35,7 @@ Module Globals
         Try
 
             ' Label files are searched in subfolders too. Only the .prn extension counts.
-            Dim LabelFiles = My.Computer.FileSystem.GetFiles("C:\Atlas\Labels", FileIO.SearchOption.SearchAllSubDirectories, {"*.prn"})
+            Dim LabelFiles = My.Computer.FileSystem.GetFiles(Path, FileIO.SearchOption.SearchAllSubDirectories, {"*.prn"})
 
             If LabelFiles.Count > 0 Then
                 bFileCount = True

@@ -1077,7 +1077,7 @@ Public Class LLRPControl
   ''' </summary>
   Protected Sub SetState(NewState As CtrlState)
     If (mCurrentState <> NewState) Then
-      RaiseEvent StatusChange(Me, mCurrentState)
+      RaiseEvent StatusChange(Me, NewState)
     End If
     mCurrentState = NewState
   End Sub
@@ -1357,7 +1357,7 @@ Public Class LLRPControl
     ' Antenna ID 0 addresses every antenna. Per-antenna settings come later through
     ' BuildAntennaConfiguration inside each ROSpec.
     AC = New AntennaConfiguration(0)  ' Applies to all antennas
-    AC.RFReceiver.Add(New RFReceiver(1))
+    AC.RFReceiver.Add(New RFReceiver(RxSensitivityIndex))
     AC.RFTransmitter.Add(New RFTransmitter(1, 0, TxPowerIndex))
 
     Dim InvComm As C1G2InventoryCommand = New C1G2InventoryCommand(False)

@@ -441,9 +441,8 @@ Public Class PalletGroup
 
         Me.mTagList.Remove(strTagID)
 
-        ' Line items are looked up here by LocationId followed by ItemNumber, so "L1" and
-        ' "A100" give the key "L1A100".
-        Dim strKey As String = LocationId + AWC96Tag.ItemNumber
+        ' Line items are keyed by item code, the tag's ItemNumber.
+        Dim strKey As String = AWC96Tag.ItemNumber
 
         If Me.mPalletLineItems.ContainsKey(strKey) Then
             ' A line is removed rather than left at zero, so its Expected_Qty also drops out

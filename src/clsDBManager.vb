@@ -90,7 +90,7 @@ Public Class clsDBManager
             ' The reader loop below maps fields by position 0 to 11. Adding or reordering columns
             ' here needs the Case indexes changed to match. Each row counts as quantity 1, and
             ' DISTINCT drops identical scan rows.
-            Dim SelectSQLStm As String = "Select distinct ReaSN, SrlNbr, FrnPrtNbr, tblFrnPrts.Description as PWDescription ,RFID01.FrnPrtNbr as ItemNumber, RFID01.Description, 1 as Quantity, VlcPrmFP.WrhLoc as PWHomeLoacation, loc.WrhLoc as CALVENEXLocation, RFID01.CrtDte," & _
+            Dim SelectSQLStm As String = "Select distinct ReaSN, SrlNbr, RFID01.FrnPrtNbr, FrnPrts.Description as PWDescription ,RFID01.FrnPrtNbr as ItemNumber, RFID01.Description, 1 as Quantity, VlcPrmFP.WrhLoc as PWHomeLoacation, loc.WrhLoc as CALVENEXLocation, RFID01.CrtDte," & _
                                                     " RFID01.CrtTme, RFID01.CrtUsr from clrfid01 RFID01 " & _
                                                     " Inner Join tblLocations loc on loc.RegionID = RFID01.ReaSN" & _
                                                     " left Join VlcPrmFP on RFID01.FrnPrtNbr = VlcPrmFP.FrnPrtNbr" & _

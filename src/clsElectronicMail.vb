@@ -30,6 +30,7 @@ Public Class clsElectronicMail
         End Get
         Set(ByVal value As String)
             pSMTPServer = value
+            strMailClient.Host = value
         End Set
     End Property
 
@@ -79,6 +80,7 @@ Public Class clsElectronicMail
         End Get
         Set(ByVal value As String)
             pPort = value
+            strMailClient.Port = pPort
         End Set
     End Property
 
@@ -88,6 +90,7 @@ Public Class clsElectronicMail
         End Get
         Set(ByVal value As String)
             pCredUser = value
+            strMailClient.Credentials = New System.Net.NetworkCredential(pCredUser, pCredPW)
         End Set
     End Property
 
@@ -97,6 +100,7 @@ Public Class clsElectronicMail
         End Get
         Set(ByVal value As String)
             pCredPW = value
+            strMailClient.Credentials = New System.Net.NetworkCredential(pCredUser, pCredPW)
         End Set
     End Property
 
@@ -144,7 +148,7 @@ Public Class clsElectronicMail
         Try
             FromAddress = New MailAddress(pFromAddr)
 
-            Dim ToAddresses As String() = ToAddr.Split(";"c)
+            Dim ToAddresses As String() = ToAddr.Split(New Char() {";"c}, StringSplitOptions.RemoveEmptyEntries)
             strAttachment = Nothing
             ' An empty file name means no attachment. The Attachment constructor opens the file
             ' here, so a missing file fails before any message is built.
@@ -177,6 +181,9 @@ Public Class clsElectronicMail
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.OkOnly, "Error 109")
             Return False
+        Finally
+            ' The message disposes an attachment it holds; this also releases one it never got.
+            If strAttachment IsNot Nothing Then strAttachment.Dispose()
         End Try
         Return True
 

@@ -157,6 +157,7 @@ Public Class frmMain2
 
 
             End Select
+            Me.btnKeyPad.Enabled = (vRunState = PortalRunState.WaitForPallet)
 
 
         Catch ex As Exception
@@ -951,7 +952,7 @@ Public Class frmMain2
 
                                 Dim strPalletID As String = fieldData(0)
 
-                                If strPalletID = txtPortalPalletId.Text Then
+                                If strPalletID = txtPortalPalletId.Text.Trim Then
 
                                     ' Reset PalletCorrect
                                     PalletCorrect = False
@@ -1247,6 +1248,7 @@ Public Class frmMain2
                         ' standalone mode.
                         mHostControl.SetStationStatus(False, False, False)
                         mHostControl.ShutdownWithWait(1000)
+                        mHostControl.HostIPAddress = App.Configuration.HostIPAddress
                         mHostControl.Start()
                     End If
                 End If
@@ -1272,6 +1274,7 @@ Public Class frmMain2
                     ' changes have been saved, deal with them here
 
                     ' so lets create a new shift manager
+                    RemoveHandler mShiftManager.OnShiftChange, AddressOf ShiftChangeDetected
                     mShiftManager = New ShiftManager(My.Settings.Shift1StartTime, My.Settings.Shift2StartTime, My.Settings.Shift3StartTime)
                     AddHandler mShiftManager.OnShiftChange, AddressOf ShiftChangeDetected
                     UpdateCurrentShiftText()
@@ -1684,6 +1687,7 @@ Public Class frmMain2
 
 
             Dim ErItem As Integer = 0
+            Dim LogFailed As Boolean = False
             ' Sends one observation per EPC tag held by each line item. All share ObsTime, so
             ' every observation of a pallet carries the same time.
             For Each plitem In mPalletGroup.PalletLineItems.Values
@@ -1727,10 +1731,11 @@ Public Class frmMain2
                     If mHostControl.LogTagObservation(myOb) = False Then
 
                         ' A failed send shows a message and moves on to the next tag. The pallet
-                        ' is still reset afterwards, which deletes its build file.
+                        ' is then kept, with its build file, so that it can be completed again.
+                        LogFailed = True
                         NorthernApex.Windows.Forms.BigMessageBox.Show( _
                         String.Format("Log Tag Observation failed for EPC={0}, adjust code to handle the error.", _
-                                      (plitem.EPCTag.GetHexStringFull)), _
+                                      (epc1.GetHexStringFull)), _
                         "Warning: Log Tag Observation failed", _
                         MessageBoxButtons.OK, MessageBoxIcon.None, _
                         MessageBoxDefaultButton.Button1, 0)
@@ -1766,6 +1771,7 @@ Public Class frmMain2
 
                 If mHostControl.LogTagObservation(myOb) = False Then
 
+                    LogFailed = True
                     NorthernApex.Windows.Forms.BigMessageBox.Show( _
                     String.Format("Log Tag Observation failed for EPC={0}, adjust code to handle the error.", _
                                   (badItem.EPCTag.GetHexStringFull)), _
@@ -1778,7 +1784,7 @@ Public Class frmMain2
             Next
 
             ' reset everything again
-            ResetPalletGroup()
+            If Not LogFailed Then ResetPalletGroup()
 
         Catch ex As Exception
 

@@ -54,7 +54,6 @@ Namespace NorthernApex.CabineTRACK.Primewood
         Public Event TagObservationSent As TagObservationSentDelegate
         Public Event TagObservationStored As TagObservationStoredDelegate
 
-        Private ReadOnly mHost As String
         Private ReadOnly mPort As Integer
         Private ReadOnly mStored As New Queue(Of String)
         Private mStatus As String
@@ -62,9 +61,12 @@ Namespace NorthernApex.CabineTRACK.Primewood
         Private mConnected As Boolean
 
         Public Sub New(HostIPAddress As String, HostPort As Integer, HostDBConnectionString As String)
-            mHost = HostIPAddress
+            Me.HostIPAddress = HostIPAddress
             mPort = HostPort
         End Sub
+
+        ''' <summary>The address the next Start connects to.</summary>
+        Public Property HostIPAddress As String
 
         Public ReadOnly Property IsConnected As Boolean
             Get
@@ -115,7 +117,7 @@ Namespace NorthernApex.CabineTRACK.Primewood
 
         Private Sub Connect()
             Dim Client As New TcpClient()
-            If Client.ConnectAsync(mHost, mPort).Wait(1000) AndAlso Client.Connected Then
+            If Client.ConnectAsync(HostIPAddress, mPort).Wait(1000) AndAlso Client.Connected Then
                 mClient = Client
                 SetConnected(True)
             Else

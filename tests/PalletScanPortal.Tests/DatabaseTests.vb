@@ -37,9 +37,41 @@ Public Class DatabaseTests
         Assert.That(clsDBManager.daPalletItems.GetByPalletID("W0000000"), [Is].Empty)
     End Sub
 
+    Private Shared Sub Execute(Conn As OdbcConnection, Sql As String, ParamArray Values As Object())
+        Using Command As New OdbcCommand(Sql, Conn)
+            For Each Value In Values
+                Command.Parameters.AddWithValue("p", Value)
+            Next
+            Command.ExecuteNonQuery()
+        End Using
+    End Sub
+
+    <Test>
+    Public Sub ScanRowsAreReadWithTheirLocationsAndPartsAndCountedByItem()
+        Using Conn As New OdbcConnection(CONNECTION)
+            Conn.Open()
+            For Each Table In {"clrfid01", "tblLocations", "VlcPrmFP", "FrnPrts"}
+                Execute(Conn, "DELETE FROM " & Table)
+            Next
+            For Each Row In {({"A", 800}), ({"A", 900}), ({"B", 900}), ({"A", 900})}
+                Execute(Conn, "INSERT INTO clrfid01 VALUES (?, ?, ?, ?, ?, ?, ?)", "R1", "SN1", Row(0), "Desc " & CStr(Row(0)), 20261215, Row(1), "op")
+            Next
+            Execute(Conn, "INSERT INTO clrfid01 VALUES (?, ?, ?, ?, ?, ?, ?)", "R1", "SN2", "C", "Desc C", 20261215, 800, "op")
+            Execute(Conn, "INSERT INTO tblLocations VALUES (?, ?)", "R1", "P1")
+            For Each Item In {"A", "B"}
+                Execute(Conn, "INSERT INTO VlcPrmFP VALUES (?, ?)", Item, "H" & Item)
+                Execute(Conn, "INSERT INTO FrnPrts VALUES (?, ?)", Item, "PW desc " & Item)
+            Next
+        End Using
+        Dim Manager As New clsDBManager(CONNECTION)
+        Dim Items = clsDBManager.daPalletItems.GetRFID01_ByID("SN1")
+        Assert.That(Items.Select(Function(i) String.Join(" ", i.SrlNbr, i.ItemNumber, i.PWDescription, i.Description, i.PWHomeLoacation, i.CALVENEXLocation, i.Quantity)),
+                    [Is].EquivalentTo({"SN1 A PW desc A Desc A HA P1 2", "SN1 B PW desc B Desc B HB P1 1"}))
+    End Sub
+
     <Test>
     Public Sub AQueryErrorIsLoggedAndThrownWrapped()
-        Dim Manager As New clsDBManager(CONNECTION)
+        Dim Manager As New clsDBManager(CONNECTION.Replace("Database=palletscan", "Database=nosuchdb"))
         Dim Err = Assert.Throws(Of Exception)(Sub() clsDBManager.daPalletItems.GetRFID01_ByID("SN1"))
         Assert.That(Err.Message, [Is].EqualTo("Error in tblPalletItems Select by ID"))
         Assert.That(Err.InnerException, [Is].InstanceOf(Of OdbcException))

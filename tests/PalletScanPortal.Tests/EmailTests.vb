@@ -41,6 +41,16 @@ Public Class EmailTests
     End Sub
 
     <Test>
+    Public Sub AMailSetUpThroughItsPropertiesIsSentToEachListedAddress()
+        Ui.Reset()
+        Dim Mail As New clsElectronicMail() With {.SMTPServer = "localhost", .Port = "2525", .CredentialUser = "station", .CredentialPW = "secret",
+                                                  .FromAddr = "station@example.com", .ToAddr = "supervisor@example.com;;lead@example.com;", .Subject = "Portal properties"}
+        Assert.That(Mail.SendEmail("Body"), [Is].True, String.Join(" ", Ui.Boxes))
+        Dim Mails = Directory.GetFiles(Path.Combine(MAILDIR, "new")).Select(Function(f) File.ReadAllText(f))
+        Assert.That(Mails.Any(Function(m) m.Contains("Subject: Portal properties") AndAlso m.Contains("supervisor@example.com, lead@example.com")), [Is].True)
+    End Sub
+
+    <Test>
     Public Sub AnUnreachableServerGivesError108()
         SendTestEmail("1")
         Assert.That(Ui.Boxes.Single(), Does.StartWith("Error 108: "))

@@ -78,6 +78,28 @@ Public Class OptionsTests
     End Sub
 
     <Test>
+    Public Sub TheHostControlReconnectsAtANewHostAddress()
+        Station.Prepare()
+        Dim Host As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        Host.Start()
+        App.Configuration.HostPort = CType(Host.LocalEndpoint, Net.IPEndPoint).Port
+        App.Configuration.HostIPAddress = "127.0.0.2"
+        App.Configuration.RunSystemStandAlone = False
+        Dim Form = Ui.WaitingForPallet()
+        Try
+            Assert.That(Form.lblHostStatus.Text, [Is].EqualTo("Host: Not Connected"))
+            OpenOptions(Form, "portal", Sub(o)
+                                            o.txtHostIPAddress.Text = "127.0.0.1"
+                                            Ui.Click(o.btnOK)
+                                        End Sub)
+            Assert.That(Ui.WaitFor(Function() Form.lblHostStatus.Text = "Host: Connected"), [Is].True)
+        Finally
+            Ui.Close(Form)
+            Host.Stop()
+        End Try
+    End Sub
+
+    <Test>
     Public Sub SaveStopsAtAnInvalidFieldAndShowsItsPage()
         Station.Prepare()
         Dim Form = Ui.WaitingForPallet()

@@ -42,6 +42,9 @@ Public Class PalletGroupTests
         Assert.That(Read(G, Station.Tag("Q", 3)), [Is].False)
         Assert.That(Read(G, "300833B2DDD9014000000001", "E2801160200074CF085B0001"), [Is].False)
         Assert.That(G.PalletLineItems("A").Scanned_Qty, [Is].EqualTo(1))
+        Read(G, Station.Tag("A", 2))
+        Assert.That(G.Remove(DirectCast(EPCEncodingFactory.ParseHex(Station.Tag("A", 2)), AWC96), "L1"), [Is].True)
+        Assert.That(G.PalletLineItems("A").Scanned_Qty, [Is].EqualTo(1), "removing a tag takes it off its line")
         Assert.That(G.BadTagList.Keys, [Is].EquivalentTo({Station.Tag("Q", 3), "E2801160200074CF085B0001"}))
         Dim Duplicate As Boolean
         G.ValidateTag(New PortalTagData(Station.Tag("Q", 3), ""), True, Duplicate)

@@ -67,9 +67,11 @@ Public Class PalletLoadTests
             Digits = "1234"
             Ui.Click(Main.btnKeyPad)
             Assert.That(Ui.Boxes.Single(), Does.StartWith("Pallet Id Invalid: Pallet Id's must be 5 or 6 Digits."))
+            Assert.That(Main.btnKeyPad.Enabled, [Is].True)
             Digits = "12345"
             Ui.Click(Main.btnKeyPad)
             Assert.That(Grid(Main), [Is].EqualTo({"A Desc A 1 / 0"}))
+            Assert.That(Main.btnKeyPad.Enabled, [Is].False, "no other pallet is keyed in over a loaded one")
         Finally
             Ui.Close(Main)
         End Try
