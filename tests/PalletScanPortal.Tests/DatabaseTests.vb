@@ -4,19 +4,22 @@ Imports System.Data.Odbc
 Public Class DatabaseTests
     Const CONNECTION As String = "Driver={MariaDB Unicode};Server=127.0.0.1;Database=palletscan;User=palletscan;Password=palletscan;"
 
+    Private Shared Sub Execute(Conn As OdbcConnection, Sql As String, ParamArray Values As Object())
+        Using Command As New OdbcCommand(Sql, Conn)
+            For Each Value In Values
+                Command.Parameters.AddWithValue("p", Value)
+            Next
+            Command.ExecuteNonQuery()
+        End Using
+    End Sub
+
     <SetUp>
     Public Sub Rows()
         Using Conn As New OdbcConnection(CONNECTION)
             Conn.Open()
-            Call New OdbcCommand("DELETE FROM tblPalletItems", Conn).ExecuteNonQuery()
+            Execute(Conn, "DELETE FROM tblPalletItems")
             For Each Row In {({"W1234567", "A", "2"}), ({"W1234567", "B", "1"}), ({"W1234567", "A", "3"}), ({"W7654321", "C", "9"})}
-                Using Insert As New OdbcCommand("INSERT INTO tblPalletItems (PalletId, ItemNumber, Description, Quantity) VALUES (?, ?, ?, ?)", Conn)
-                    Insert.Parameters.AddWithValue("PalletId", Row(0))
-                    Insert.Parameters.AddWithValue("ItemNumber", Row(1))
-                    Insert.Parameters.AddWithValue("Description", "Item " & Row(1))
-                    Insert.Parameters.AddWithValue("Quantity", CInt(Row(2)))
-                    Insert.ExecuteNonQuery()
-                End Using
+                Execute(Conn, "INSERT INTO tblPalletItems (PalletId, ItemNumber, Description, Quantity) VALUES (?, ?, ?, ?)", Row(0), Row(1), "Item " & Row(1), CInt(Row(2)))
             Next
         End Using
     End Sub
@@ -35,15 +38,6 @@ Public Class DatabaseTests
         Dim Items = clsDBManager.daPalletItems.GetByPalletID("W1234567")
         Assert.That(Items.Select(Function(i) i.PalletId & " " & i.ItemNumber & " " & i.Description & " " & i.Quantity), [Is].EqualTo({"W1234567 A Item A 5", "W1234567 B Item B 1"}))
         Assert.That(clsDBManager.daPalletItems.GetByPalletID("W0000000"), [Is].Empty)
-    End Sub
-
-    Private Shared Sub Execute(Conn As OdbcConnection, Sql As String, ParamArray Values As Object())
-        Using Command As New OdbcCommand(Sql, Conn)
-            For Each Value In Values
-                Command.Parameters.AddWithValue("p", Value)
-            Next
-            Command.ExecuteNonQuery()
-        End Using
     End Sub
 
     <Test>
