@@ -77,7 +77,7 @@ Namespace Windows.Forms
     Public Class AboutBoxDialog
         Inherits Form
 
-        Friend WithEvents txtValicationCode As New TextBox With {.ReadOnly = True, .Location = New Point(20, 80), .Width = 420}
+        Friend WithEvents txtValidationCode As New TextBox With {.ReadOnly = True, .Location = New Point(20, 80), .Width = 420}
 
         Public Sub New()
             Me.Text = "About " & My.Application.Info.ProductName
@@ -86,7 +86,7 @@ Namespace Windows.Forms
             Me.StartPosition = FormStartPosition.CenterScreen
             Dim btnOK As New Button With {.Text = "OK", .DialogResult = DialogResult.OK, .Location = New Point(345, 125), .Size = New Size(95, 35)}
             Me.Controls.AddRange({New Label With {.Text = String.Format("{0} {1}{2}{3}Hardware validation code:", My.Application.Info.ProductName, My.Application.Info.Version, vbNewLine, clsIntelliLockLicense.mMessage & vbNewLine),
-                                                  .Location = New Point(20, 10), .Size = New Size(420, 65)}, txtValicationCode, btnOK})
+                                                  .Location = New Point(20, 10), .Size = New Size(420, 65)}, txtValidationCode, btnOK})
             Me.AcceptButton = btnOK
         End Sub
     End Class

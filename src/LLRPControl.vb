@@ -614,7 +614,7 @@ Public Class LLRPControl
     ''' Never returns 0, because after UInt32.MaxValue the counter restarts at 1. An ID of 0 means
     ''' "all specs" in the delete calls, and HandleTagReport treats a 0 AccessSpecID as "not ours".
     ''' </summary>
-    Public Function NexAvailableAccessSpecId() As UInt32
+    Public Function NextAvailableAccessSpecId() As UInt32
       If (LastAccessSpecId = UInt32.MaxValue) Then
         LastAccessSpecId = 0
       End If
@@ -672,7 +672,7 @@ Public Class LLRPControl
   ''' <summary>
   ''' Same scheme as MfrName, for the reader model code.
   ''' </summary>
-  Public ReadOnly Property ModeName As String
+  Public ReadOnly Property ModelName As String
     Get
       Select Case mModelNameCode
         'No data from the RFID Reader
@@ -972,7 +972,7 @@ Public Class LLRPControl
           Case 0 : 'Shutdown event triggered
             Continue Do
 
-          Case 1 : 'New entires in the event queue
+          Case 1 : 'New entries in the event queue
 
           ' 258 is WaitHandle.WaitTimeout: nothing happened for mWakeupInterval ms.
           Case 258 'Timeout... Check to make sure the reader is connected
@@ -1185,7 +1185,7 @@ Public Class LLRPControl
     'Get Reader Identification Information
     If (Not GetReaderIdentification()) Then Return False
 
-    'Get Reader Capaibilities
+    'Get Reader Capabilities
     If (Not GetReaderCapabilities()) Then Return False
     ' A reader with no antennas or no TX power table cannot be configured, so initialization fails
     ' and the reader is disconnected.

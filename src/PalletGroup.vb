@@ -492,7 +492,7 @@ Public Class PalletGroup
         Me.mPalletLineItems.Clear()
     End Sub
 
-    Public ReadOnly Property RemaingScanTime As TimeSpan
+    Public ReadOnly Property RemainingScanTime As TimeSpan
         Get
             ' With ScanDuration at 30s and StartTime 12s ago, this gives 18s. Past 30s it is
             ' clamped to zero. While StartTime is still MinValue, the elapsed time is huge and

@@ -129,7 +129,7 @@ Public Class clsDBManager
                             Case 6
                                 myItem.Quantity = CType(Convert.ChangeType(MyReader(index), t), Integer)
                             Case 7
-                                myItem.PWHomeLoacation = CType(Convert.ChangeType(MyReader(index), t), String)
+                                myItem.PWHomeLocation = CType(Convert.ChangeType(MyReader(index), t), String)
                             Case 8
                                 myItem.CALVENEXLocation = CType(Convert.ChangeType(MyReader(index), t), String)
                             Case 9
@@ -269,7 +269,7 @@ Public Class clsDBManager
         Public Description As String
         Public ProcessCode As Integer
         Public Quantity As Integer
-        Public PWHomeLoacation As String
+        Public PWHomeLocation As String
         Public CALVENEXLocation As String
         Public CrtDte As Integer
         Public CrtTime As Integer

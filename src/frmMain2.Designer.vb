@@ -30,7 +30,7 @@ Partial Class frmMain2
         Dim DataGridViewCellStyle20 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle()
         Dim DataGridViewCellStyle21 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmMain2))
-        Me.lblVerion = New System.Windows.Forms.Label()
+        Me.lblVersion = New System.Windows.Forms.Label()
         Me.lblCurrentShift = New System.Windows.Forms.Label()
         Me.pnlObsInfo = New System.Windows.Forms.Panel()
         Me.lblCurShorts = New System.Windows.Forms.Label()
@@ -78,14 +78,14 @@ Partial Class frmMain2
         Me.cmsMenu.SuspendLayout()
         Me.SuspendLayout()
         '
-        'lblVerion
+        'lblVersion
         '
-        Me.lblVerion.AutoSize = True
-        Me.lblVerion.Location = New System.Drawing.Point(416, 25)
-        Me.lblVerion.Name = "lblVerion"
-        Me.lblVerion.Size = New System.Drawing.Size(60, 13)
-        Me.lblVerion.TabIndex = 9
-        Me.lblVerion.Text = "Version X.xx"
+        Me.lblVersion.AutoSize = True
+        Me.lblVersion.Location = New System.Drawing.Point(416, 25)
+        Me.lblVersion.Name = "lblVersion"
+        Me.lblVersion.Size = New System.Drawing.Size(60, 13)
+        Me.lblVersion.TabIndex = 9
+        Me.lblVersion.Text = "Version X.xx"
         '
         'lblCurrentShift
         '
@@ -558,7 +558,7 @@ Partial Class frmMain2
         Me.Controls.Add(Me.txtPortalPalletId)
         Me.Controls.Add(Me.Label5)
         Me.Controls.Add(Me.pnlObsInfo)
-        Me.Controls.Add(Me.lblVerion)
+        Me.Controls.Add(Me.lblVersion)
         Me.Controls.Add(Me.lblCurrentShift)
         Me.Controls.Add(Me.btnMenu)
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
@@ -574,7 +574,7 @@ Partial Class frmMain2
 
     End Sub
     Friend WithEvents btnMenu As System.Windows.Forms.Button
-    Friend WithEvents lblVerion As System.Windows.Forms.Label
+    Friend WithEvents lblVersion As System.Windows.Forms.Label
     Friend WithEvents lblCurrentShift As System.Windows.Forms.Label
     Friend WithEvents pnlObsInfo As System.Windows.Forms.Panel
     Friend WithEvents lblCurShorts As System.Windows.Forms.Label

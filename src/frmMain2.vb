@@ -189,7 +189,7 @@ Public Class frmMain2
 
             UpgradeMySettings()
             ChangePortalState(PortalRunState.Startup)
-            Me.lblVerion.Text = "Version " & My.Application.Info.Version.ToString()
+            Me.lblVersion.Text = "Version " & My.Application.Info.Version.ToString()
 
             ' A placeholder group (ID 0, TimeSpan.MinValue) keeps mPalletGroup set until a real
             ' pallet is loaded.
@@ -468,7 +468,7 @@ Public Class frmMain2
                 UIUpdateCounts()
 
                 ' hide all valid items if necessary
-                HideValidItemsIfNeccessary()
+                HideValidItemsIfNecessary()
 
                 ' I prefer starting with no rows selected
                 dgvCartContents.ClearSelection()
@@ -714,14 +714,14 @@ Public Class frmMain2
 
                 ' not a tag we are expecting for this list, still have to check items already scanned and/or dups
 
-                Dim bagItemExists As Boolean = False
+                Dim badItemExists As Boolean = False
                 For Each grow As DataGridViewRow In dgvBadTags.Rows
                     If grow.Cells(0).Value.ToString() = aTag.DisplayData Then
-                        bagItemExists = True
+                        badItemExists = True
                     End If
                 Next
 
-                If bagItemExists = False Then
+                If badItemExists = False Then
                     If aTag.DisplayData.Trim() = String.Empty Then
                         Dim BlankTagNote As String = ""
                     End If
@@ -760,7 +760,7 @@ Public Class frmMain2
             UIUpdateCounts()
 
             ' hide all valid items if necessary
-            HideValidItemsIfNeccessary()
+            HideValidItemsIfNecessary()
 
             ' I prefer starting with no rows selected
             dgvCartContents.ClearSelection()
@@ -843,15 +843,15 @@ Public Class frmMain2
 
             ' we'll use this to set things before the host control is started or set
 
-            Dim IsConCted As Boolean = False
+            Dim IsConnected As Boolean = False
             Dim tagcount As Integer = 0
 
             If mHostControl IsNot Nothing Then
-                IsConCted = mHostControl.IsConnected
+                IsConnected = mHostControl.IsConnected
                 tagcount = mHostControl.TagObservationCount
             End If
 
-            Dim syncStatus As String = String.Format("Host: {0}", If(IsConCted, "Connected", "Not Connected"))
+            Dim syncStatus As String = String.Format("Host: {0}", If(IsConnected, "Connected", "Not Connected"))
 
             ' The count is added only above 0, e.g. "Host: Connected, Tag Obs: 3".
             If tagcount > 0 Then
@@ -860,8 +860,8 @@ Public Class frmMain2
 
             lblHostStatus.Text = syncStatus
 
-            lblHostStatus.ForeColor = If(IsConCted, Color.Black, Color.White)
-            lblHostStatus.BackColor = If(IsConCted, Color.LimeGreen, Color.Red)
+            lblHostStatus.ForeColor = If(IsConnected, Color.Black, Color.White)
+            lblHostStatus.BackColor = If(IsConnected, Color.LimeGreen, Color.Red)
 
 
         Catch ex As Exception
@@ -1033,7 +1033,7 @@ Public Class frmMain2
                     UIUpdateCounts()
 
                     ' hide all valid items if necessary
-                    HideValidItemsIfNeccessary()
+                    HideValidItemsIfNecessary()
 
                     ChangePortalState(PortalRunState.PalletIsValid)
                 End If
@@ -1068,7 +1068,7 @@ Public Class frmMain2
     ''' Nothing counts as 0. For example, 5/5 is green (or hidden with Issues Only), 5/3 is red and
     ''' 5/6 is yellow.
     ''' </summary>
-    Private Sub HideValidItemsIfNeccessary()
+    Private Sub HideValidItemsIfNecessary()
 
         Try
 
@@ -1350,7 +1350,7 @@ Public Class frmMain2
     Private Sub tmrScanCountDown_Tick(sender As Object, e As EventArgs) Handles tmrScanCountDown.Tick
         Try
 
-            lblScanTimeRemainingValue.Text = mPalletGroup.RemaingScanTime.ToString("h\:mm\:ss")
+            lblScanTimeRemainingValue.Text = mPalletGroup.RemainingScanTime.ToString("h\:mm\:ss")
 
         Catch ex As Exception
 
@@ -1428,12 +1428,12 @@ Public Class frmMain2
 
             ' Reset the counts
             UIUpdateCounts()
-            HideValidItemsIfNeccessary()
+            HideValidItemsIfNecessary()
 
             ' ResetPalletGroup has just set the group to Nothing unless it failed, so the
             ' setting's value is the one usually shown.
             If mPalletGroup IsNot Nothing Then
-                lblScanTimeRemainingValue.Text = mPalletGroup.RemaingScanTime.ToString("h\:mm\:ss")
+                lblScanTimeRemainingValue.Text = mPalletGroup.RemainingScanTime.ToString("h\:mm\:ss")
             Else
                 lblScanTimeRemainingValue.Text = My.Settings.PalletScanTimer.ToString("h\:mm\:ss")
             End If
@@ -1524,7 +1524,7 @@ Public Class frmMain2
                         ErrorMsg = "OverPack"
                         ' Overages are reported net of App.Configuration.MaxOverage_Item. For
                         ' example, 5 expected, 8 scanned and an allowance of 1 give an exception
-                        ' quantity of 2. HideValidItemsIfNeccessary applies no allowance and
+                        ' quantity of 2. HideValidItemsIfNecessary applies no allowance and
                         ' colors any count above expected yellow.
                         ExceptionQty = CType(plitem.Scanned_Qty - plitem.Expected_Qty - App.Configuration.MaxOverage_Item, Integer)
                     Else
@@ -1618,7 +1618,7 @@ Public Class frmMain2
 
     Private Sub chkIssuesOnly_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkIssuesOnly.CheckedChanged
 
-        HideValidItemsIfNeccessary()
+        HideValidItemsIfNecessary()
     End Sub
 
 #Region "On Screen Keyboard"

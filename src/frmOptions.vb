@@ -126,9 +126,9 @@ Partial Public Class frmOptions
                                             '   is setting the length/loc so that it won't call
                                             '   the function to fill the tag start/length fields.
 
-    Private mSelTagSizeChangeFromBld As Boolean 'Indicates that the selectedindexchanged event hanlder
+    Private mSelTagSizeChangeFromBld As Boolean 'Indicates that the selectedindexchanged event handler
     '   was changing to the size selected by the user which is being shown from the textboxes.
-    '   Detects if the size change was done becaues the user picked a new tag size or because
+    '   Detects if the size change was done because the user picked a new tag size or because
     '   the user changed the length/start of the tag id in the textbox.
 
     Private mFDBConnectionString As String ' Used to hold the tested database connection string.

@@ -9,7 +9,7 @@ Public NotInheritable Class illAboutBox
     ''' </summary>
     Public Shared Sub Show()
         Using dialog As New Windows.Forms.AboutBoxDialog()
-            dialog.txtValicationCode.Text = clsIntelliLockLicense.ValidationCode
+            dialog.txtValidationCode.Text = clsIntelliLockLicense.ValidationCode
             dialog.ShowDialog()
         End Using
     End Sub

@@ -6,7 +6,7 @@ Public Class LicenceTests
         Ui.Reset()
         Dim Code As String = Nothing
         Ui.DialogHandler = Sub(d)
-                               Code = DirectCast(d, Windows.Forms.AboutBoxDialog).txtValicationCode.Text
+                               Code = DirectCast(d, Windows.Forms.AboutBoxDialog).txtValidationCode.Text
                                d.DialogResult = DialogResult.OK
                            End Sub
         Dim Main As New frmMain2()
