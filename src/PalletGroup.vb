@@ -345,31 +345,31 @@ Public Class PalletGroup
     Public Function AddTag(ByVal NewTag As LLRPControl.TagActivity, ByRef TagStatus As String, ByRef ItemCode As String, ByRef PrtlTag As PortalTagData) As Boolean
         Dim blnFlag As Boolean = False
 
-        Dim udTemp As PortalTagData
+        Dim PortalTag As PortalTagData
 
         Dim blnIsDuplicate As Boolean
 
-        udTemp = New PortalTagData(CType(NewTag.TagData, EPCglobal.TDS.EPCEncoding).GetHexStringFull, NewTag.TID)
+        PortalTag = New PortalTagData(CType(NewTag.TagData, EPCglobal.TDS.EPCEncoding).GetHexStringFull, NewTag.TID)
         ' Falls back to the TID when the EPC gives no hex ID, so the tag still has a key for
         ' the lists.
-        If udTemp.TagID = String.Empty Then
-            udTemp.TagID = NewTag.TID
+        If PortalTag.TagID = String.Empty Then
+            PortalTag.TagID = NewTag.TID
         End If
 
-        If udTemp IsNot Nothing Then
-            PrtlTag = udTemp
+        If PortalTag IsNot Nothing Then
+            PrtlTag = PortalTag
         Else
             PrtlTag = Nothing
         End If
 
         ItemCode = Nothing
         blnIsDuplicate = False
-        If Me.ValidateTag(udTemp, True, blnIsDuplicate) Then
+        If Me.ValidateTag(PortalTag, True, blnIsDuplicate) Then
             ' A valid tag that was already seen changes no count, yet AddTag still returns
             ' True.
             If Not blnIsDuplicate Then
-                Me.mTagList.Add(udTemp.TagID)
-                ItemCode = udTemp.AWCTag.ItemNumber
+                Me.mTagList.Add(PortalTag.TagID)
+                ItemCode = PortalTag.AWCTag.ItemNumber
                 ' IsExpectedItem in ValidateTag already checked this same key, so this branch
                 ' runs for every new valid tag.
                 If Me.mPalletLineItems.ContainsKey(ItemCode) Then
@@ -381,8 +381,8 @@ Public Class PalletGroup
                     ' These setters append to the line's tag lists rather than replacing an
                     ' entry, and the getters return the first tag added. Each scan therefore
                     ' adds one entry, while EPCTag and AWCTag keep returning the first.
-                    Me.mPalletLineItems(ItemCode).EPCTag = udTemp.EPCData
-                    Me.mPalletLineItems(ItemCode).AWCTag = udTemp.AWCTag
+                    Me.mPalletLineItems(ItemCode).EPCTag = PortalTag.EPCData
+                    Me.mPalletLineItems(ItemCode).AWCTag = PortalTag.AWCTag
                 End If
 
             End If
@@ -390,20 +390,20 @@ Public Class PalletGroup
         Else
             ' Rejected duplicates are ignored entirely, so each bad tag is listed only once.
             If Not blnIsDuplicate Then
-                If Not Me.mTagList.Contains(udTemp.TagID) Then
-                    If udTemp.TagID = String.Empty Then
+                If Not Me.mTagList.Contains(PortalTag.TagID) Then
+                    If PortalTag.TagID = String.Empty Then
                         ' Tags with no ID all share this placeholder as their key, so only the
                         ' first such tag reaches the bad list.
-                        udTemp.TagID = "Unrecognized Tag - Unkown ID"
+                        PortalTag.TagID = "Unrecognized Tag - Unkown ID"
                     End If
-                    TagStatus = PalletGroup.ErrorCodeLookUp(udTemp.ErrorCode)
+                    TagStatus = PalletGroup.ErrorCodeLookUp(PortalTag.ErrorCode)
 
-                    'check if the tag is either an CALVENEX Tag OR has a tag id (unknown tags always have Tag ID)
-                    If udTemp.AWCTag IsNot Nothing OrElse udTemp.TagID <> String.Empty Then
-                        If Not Me.mBadTagList.ContainsKey(udTemp.TagID) AndAlso udTemp.TagID <> String.Empty Then
-                            Dim btlItem As BadTagLineItem = New BadTagLineItem(udTemp.TagID, TagStatus)
-                            btlItem.EPCTag = udTemp.EPCData
-                            Me.mBadTagList.Add(udTemp.TagID, btlItem)
+                    'check if the tag is either an AWC96 tag OR has a tag id (unknown tags always have Tag ID)
+                    If PortalTag.AWCTag IsNot Nothing OrElse PortalTag.TagID <> String.Empty Then
+                        If Not Me.mBadTagList.ContainsKey(PortalTag.TagID) AndAlso PortalTag.TagID <> String.Empty Then
+                            Dim btlItem As BadTagLineItem = New BadTagLineItem(PortalTag.TagID, TagStatus)
+                            btlItem.EPCTag = PortalTag.EPCData
+                            Me.mBadTagList.Add(PortalTag.TagID, btlItem)
                         End If
                     End If
                 End If
@@ -461,7 +461,7 @@ Public Class PalletGroup
 
     ''' <summary>
     ''' Keeps the expected lines and their Expected_Qty but drops every read, so the same pallet
-    ''' can be scanned again. Each line's CALVENEX tag list is not cleared, so its AWCTag still
+    ''' can be scanned again. Each line's AWC96 tag list is not cleared, so its AWCTag still
     ''' returns the earlier tag.
     ''' </summary>
     Public Sub ClearItemQty()
@@ -804,9 +804,9 @@ Public Class BadTagLineItem
     Private pTagID As String
     Private pTID As String
     Private pError As String
-    Private pisCALVENEXTg As Boolean
+    Private pIsAWCTag As Boolean
     Private pEPCTg As EPCEncoding
-    Private pCALVENEXTg As AWC96
+    Private pAWCTag As AWC96
 
     Public Sub New(ByVal TagId As String, ByVal ErrorMessage As String)
         Me.pTagID = TagId
@@ -842,7 +842,7 @@ Public Class BadTagLineItem
 
     Public ReadOnly Property isAWCTag As Boolean
         Get
-            Return Me.pisCALVENEXTg
+            Return Me.pIsAWCTag
         End Get
     End Property
 

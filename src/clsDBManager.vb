@@ -131,7 +131,7 @@ Public Class clsDBManager
                             Case 7
                                 myItem.PWHomeLocation = CType(Convert.ChangeType(MyReader(index), t), String)
                             Case 8
-                                myItem.CALVENEXLocation = CType(Convert.ChangeType(MyReader(index), t), String)
+                                myItem.AWCLocation = CType(Convert.ChangeType(MyReader(index), t), String)
                             Case 9
                                 myItem.CrtDte = CType(Convert.ChangeType(MyReader(index), t), Integer)
                             Case 10
@@ -270,7 +270,7 @@ Public Class clsDBManager
         Public ProcessCode As Integer
         Public Quantity As Integer
         Public PWHomeLocation As String
-        Public CALVENEXLocation As String
+        Public AWCLocation As String
         Public CrtDte As Integer
         Public CrtTime As Integer
         Public CrtUsr As String

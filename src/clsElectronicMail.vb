@@ -20,7 +20,7 @@ Public Class clsElectronicMail
     Private pCredPW As String       ' Defined pw credentials 
     Private pFileName As String     ' Tracks File Attachment for email    
 
-    Private strMailClient As System.Net.Mail.SmtpClient
+    Private mailClient As System.Net.Mail.SmtpClient
     Private emailMsg As System.Net.Mail.MailMessage
     Private netAuth As System.Net.NetworkCredential
 
@@ -30,7 +30,7 @@ Public Class clsElectronicMail
         End Get
         Set(ByVal value As String)
             pSMTPServer = value
-            strMailClient.Host = value
+            mailClient.Host = value
         End Set
     End Property
 
@@ -80,7 +80,7 @@ Public Class clsElectronicMail
         End Get
         Set(ByVal value As String)
             pPort = value
-            strMailClient.Port = pPort
+            mailClient.Port = pPort
         End Set
     End Property
 
@@ -90,7 +90,7 @@ Public Class clsElectronicMail
         End Get
         Set(ByVal value As String)
             pCredUser = value
-            strMailClient.Credentials = New System.Net.NetworkCredential(pCredUser, pCredPW)
+            mailClient.Credentials = New System.Net.NetworkCredential(pCredUser, pCredPW)
         End Set
     End Property
 
@@ -100,7 +100,7 @@ Public Class clsElectronicMail
         End Get
         Set(ByVal value As String)
             pCredPW = value
-            strMailClient.Credentials = New System.Net.NetworkCredential(pCredUser, pCredPW)
+            mailClient.Credentials = New System.Net.NetworkCredential(pCredUser, pCredPW)
         End Set
     End Property
 
@@ -116,7 +116,7 @@ Public Class clsElectronicMail
 
     Sub New()
         pFileName = ""
-        strMailClient = New SmtpClient
+        mailClient = New SmtpClient
     End Sub
 
     ''' <summary>
@@ -126,42 +126,42 @@ Public Class clsElectronicMail
     Sub New(ByVal pServer As String, ByVal pCredUser As String, ByVal pCredPW As String, ByVal pPort As Integer)
         pFileName = ""
         ' Define credentials and create the mail client
-        strMailClient = New SmtpClient(pServer)
+        mailClient = New SmtpClient(pServer)
         netAuth = New System.Net.NetworkCredential(pCredUser, pCredPW)
-        strMailClient.Host = pServer
-        strMailClient.Port = pPort
-        strMailClient.EnableSsl = True
-        strMailClient.Credentials = netAuth
+        mailClient.Host = pServer
+        mailClient.Port = pPort
+        mailClient.EnableSsl = True
+        mailClient.Credentials = netAuth
     End Sub
 
     Sub New(ByVal pServer As String)
         pFileName = ""
-        strMailClient = New SmtpClient(pServer)
+        mailClient = New SmtpClient(pServer)
     End Sub
 
     '  Sends the mail message to the mail client
     Public Function SendEmail(ByVal pMsg As String) As Boolean
         Dim FromAddress As MailAddress
 
-        Dim strAttachment As System.Net.Mail.Attachment
+        Dim mailAttachment As System.Net.Mail.Attachment
 
         Try
             FromAddress = New MailAddress(pFromAddr)
 
             Dim ToAddresses As String() = ToAddr.Split(New Char() {";"c}, StringSplitOptions.RemoveEmptyEntries)
-            strAttachment = Nothing
+            mailAttachment = Nothing
             ' An empty file name means no attachment. The Attachment constructor opens the file
             ' here, so a missing file fails before any message is built.
             If (pFileName <> "") Then
-                strAttachment = New System.Net.Mail.Attachment(pFileName)
+                mailAttachment = New System.Net.Mail.Attachment(pFileName)
             End If
             Using mailMsg As New MailMessage
                 For Each strToAddress As String In ToAddresses
                     mailMsg.[To].Add(strToAddress)
                 Next
 
-                If strAttachment IsNot Nothing Then
-                    mailMsg.Attachments.Add(strAttachment)
+                If mailAttachment IsNot Nothing Then
+                    mailMsg.Attachments.Add(mailAttachment)
                 End If
                 mailMsg.From = FromAddress
                 mailMsg.Subject = pSubject
@@ -169,7 +169,7 @@ Public Class clsElectronicMail
                 ' throws and is reported as Error 109.
                 mailMsg.Body = pMsg.Trim
 
-                strMailClient.Send(mailMsg)
+                mailClient.Send(mailMsg)
             End Using
 
         Catch smtpex As SmtpException
@@ -183,7 +183,7 @@ Public Class clsElectronicMail
             Return False
         Finally
             ' The message disposes an attachment it holds; this also releases one it never got.
-            If strAttachment IsNot Nothing Then strAttachment.Dispose()
+            If mailAttachment IsNot Nothing Then mailAttachment.Dispose()
         End Try
         Return True
 

@@ -37,7 +37,7 @@ Public Class frmMain2
     Private mPalletGroup As PalletGroup
     Private mPalletLineItem As PalletLineItem
     Private mPalletItemList As List(Of clsDBManager.rwPalletItems)
-    Private mRFID_01_consumer As List(Of clsDBManager.rwRFID01Items)
+    Private mRFID01Items As List(Of clsDBManager.rwRFID01Items)
 
     ' DB connectivity
     Private mDBManager As clsDBManager = Nothing
@@ -441,7 +441,7 @@ Public Class frmMain2
     End Sub
 
 
-    Private Sub btnSimScan_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnPortalStartScan.Click
+    Private Sub btnPortalStartScan_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnPortalStartScan.Click
 
         Try
 
@@ -741,7 +741,7 @@ Public Class frmMain2
                     ' Column 0 holds the item code, and columns 4 and 5 hold the scanned quantity
                     ' and the sort value, following the designer's column order. Reordering the
                     ' columns in the designer breaks these indexes and the same ones in
-                    ' btnSimScan_Click.
+                    ' btnPortalStartScan_Click.
                     If grow.Cells(0).Value.ToString() = aTag.AWCTag.ItemNumber Then
                         ' update the item qty column
                         grow.Cells(4).Value = mPalletGroup.PalletLineItems(aTag.AWCTag.ItemNumber).Scanned_Qty
@@ -1203,14 +1203,14 @@ Public Class frmMain2
 
             Using oFOpts As New frmOptions(Not HasAccess)
 
-                Dim TxptrP As Double = App.Configuration.ReaderTxPower_dBm
-                Dim RxSns As Double = App.Configuration.ReaderRxSens_dBm
+                Dim OldTxPower As Double = App.Configuration.ReaderTxPower_dBm
+                Dim OldRxSens As Double = App.Configuration.ReaderRxSens_dBm
 
-                Dim pmandatory As Boolean = App.Configuration.PalletID_IsMandatory
+                Dim OldPalletIDMandatory As Boolean = App.Configuration.PalletID_IsMandatory
                 Dim ServerIP As String = App.Configuration.Zebra_Com
 
                 ' Save the old AWC96TagOptions
-                Dim AWC_FactoryId As Byte = App.Configuration.AWC96_MfrCode
+                Dim AWC_MfrCode As Byte = App.Configuration.AWC96_MfrCode
                 Dim AWC_PlantCode As Byte = App.Configuration.AWC96_PlantCode
                 Dim AWC_StationId As Byte = App.Configuration.AWC96_StationId
                 Dim AWC_Filter As Byte = App.Configuration.AWC96_FilterValue
@@ -1220,7 +1220,7 @@ Public Class frmMain2
                 Dim OldSh2 As TimeSpan = My.Settings.Shift2StartTime
                 Dim OldSh3 As TimeSpan = My.Settings.Shift3StartTime
 
-                Dim HostChanged As String = App.Configuration.HostIPAddress
+                Dim OldHostIPAddress As String = App.Configuration.HostIPAddress
 
                 ' Save the old Standalone Result
                 Dim OldRunStandAlone As Boolean = App.Configuration.RunSystemStandAlone
@@ -1241,7 +1241,7 @@ Public Class frmMain2
 
 
                 ' force a restart of the HostControl, if necessary to change the configuration
-                If App.Configuration.HostIPAddress <> HostChanged Then
+                If App.Configuration.HostIPAddress <> OldHostIPAddress Then
                     ' Changes to Host Ip
                     If App.Configuration.RunSystemStandAlone = False Then
                         ' Only a changed host IP address restarts the host control, and never in
@@ -1260,7 +1260,7 @@ Public Class frmMain2
                    My.Settings.Shift3StartTime = OldSh3 Then
 
                     ' shifts unchanged, check the tag options
-                    If App.Configuration.AWC96_MfrCode <> AWC_FactoryId OrElse _
+                    If App.Configuration.AWC96_MfrCode <> AWC_MfrCode OrElse _
                        App.Configuration.AWC96_PlantCode <> AWC_PlantCode OrElse _
                        App.Configuration.AWC96_StationId <> AWC_StationId OrElse _
                        App.Configuration.AWC96_FilterValue <> AWC_Filter Then
@@ -1303,8 +1303,8 @@ Public Class frmMain2
 
                 End If
 
-                If TxptrP <> App.Configuration.ReaderTxPower_dBm OrElse _
-                   RxSns <> App.Configuration.ReaderRxSens_dBm Then
+                If OldTxPower <> App.Configuration.ReaderTxPower_dBm OrElse _
+                   OldRxSens <> App.Configuration.ReaderRxSens_dBm Then
 
                     ' Antenna settings are cleared and then set again, in the same order as at
                     ' load.
@@ -1315,7 +1315,7 @@ Public Class frmMain2
                 End If
 
 
-                If pmandatory <> App.Configuration.PalletID_IsMandatory Then
+                If OldPalletIDMandatory <> App.Configuration.PalletID_IsMandatory Then
                     ' Turning PalletID_IsMandatory off replaces the current group with one for
                     ' pallet ID -1. Turning it on leaves the group alone.
                     If Not App.Configuration.PalletID_IsMandatory Then
@@ -1500,9 +1500,9 @@ Public Class frmMain2
 
         Try
 
-            Dim ClsVersion As New rptExceptions()
+            Dim ExceptionsReport As New rptExceptions()
             ' The date uses the current culture's default format.
-            ClsVersion.xrlblDate.Text = Now().ToString
+            ExceptionsReport.xrlblDate.Text = Now().ToString
 
             Dim NewExceptionRow As dsVelleTra.tblExceptionsRow
 
@@ -1536,7 +1536,7 @@ Public Class frmMain2
                     '#2 - Pass data where its needed
                     '#3 - Add row to tblExceptions
                     '#4 - Accept changes
-                    NewExceptionRow = ClsVersion.DsVelleTra1.tblExceptions.NewtblExceptionsRow()
+                    NewExceptionRow = ExceptionsReport.DsVelleTra1.tblExceptions.NewtblExceptionsRow()
 
                     NewExceptionRow.PalletID = Me.mPalletGroup.PalletID
                     NewExceptionRow.StationID = App.Configuration.StationName
@@ -1553,10 +1553,10 @@ Public Class frmMain2
                     NewExceptionRow.EndEdit()
 
                     ' Add row to tblExceptions
-                    ClsVersion.DsVelleTra1.tblExceptions.AddtblExceptionsRow(NewExceptionRow)
+                    ExceptionsReport.DsVelleTra1.tblExceptions.AddtblExceptionsRow(NewExceptionRow)
 
                     ' Accept changes
-                    ClsVersion.DsVelleTra1.AcceptChanges()
+                    ExceptionsReport.DsVelleTra1.AcceptChanges()
 
                 End If
             Next
@@ -1566,7 +1566,7 @@ Public Class frmMain2
 
                 ' Each bad tag becomes one row with expected 0, count 1 and exception quantity 1.
                 ' Serial number and home location are not set.
-                Dim NewBadTagRow As dsVelleTra.tblExceptionsRow = ClsVersion.DsVelleTra1.tblExceptions.NewtblExceptionsRow()
+                Dim NewBadTagRow As dsVelleTra.tblExceptionsRow = ExceptionsReport.DsVelleTra1.tblExceptions.NewtblExceptionsRow()
 
                 NewBadTagRow.PalletID = Me.mPalletGroup.PalletID
                 NewBadTagRow.StationID = App.Configuration.StationName
@@ -1583,15 +1583,15 @@ Public Class frmMain2
                 NewBadTagRow.EndEdit()
 
                 ' Add row to tblExceptions
-                ClsVersion.DsVelleTra1.tblExceptions.AddtblExceptionsRow(NewBadTagRow)
+                ExceptionsReport.DsVelleTra1.tblExceptions.AddtblExceptionsRow(NewBadTagRow)
 
                 ' Accept changes
-                ClsVersion.DsVelleTra1.AcceptChanges()
+                ExceptionsReport.DsVelleTra1.AcceptChanges()
 
             Next
 
 
-            ClsVersion.Print()
+            ExceptionsReport.Print()
 
 
         Catch ex As Exception
@@ -1686,15 +1686,15 @@ Public Class frmMain2
             ' please note you may log the same tag more than once as it has scanned more than once
 
 
-            Dim ErItem As Integer = 0
+            Dim TagCount As Integer = 0
             Dim LogFailed As Boolean = False
             ' Sends one observation per EPC tag held by each line item. All share ObsTime, so
             ' every observation of a pallet carries the same time.
             For Each plitem In mPalletGroup.PalletLineItems.Values
-                ErItem = 0
+                TagCount = 0
                 For Each epc1 As NorthernApex.RFID.EPCglobal.TDS.EPCEncoding In plitem.mEPCTags
 
-                    ErItem += 1
+                    TagCount += 1
 
                     If myOb IsNot Nothing Then myOb = Nothing
                     Dim epc As AWC96 = TryCast(epc1, AWC96)
@@ -1721,7 +1721,7 @@ Public Class frmMain2
 
                     ' Tags beyond Expected_Qty are marked. With 2 expected and 3 tags, only the
                     ' third carries "Too many scanned!".
-                    If ErItem > plitem.Expected_Qty Then
+                    If TagCount > plitem.Expected_Qty Then
                         ' more tags scanned than expected for this item
                         myOb.Comment = "Too many scanned!"
 

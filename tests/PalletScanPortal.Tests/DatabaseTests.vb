@@ -59,7 +59,7 @@ Public Class DatabaseTests
         End Using
         Dim Manager As New clsDBManager(CONNECTION)
         Dim Items = clsDBManager.daPalletItems.GetRFID01_ByID("SN1")
-        Assert.That(Items.Select(Function(i) String.Join(" ", i.SrlNbr, i.ItemNumber, i.PWDescription, i.Description, i.PWHomeLocation, i.CALVENEXLocation, i.Quantity)),
+        Assert.That(Items.Select(Function(i) String.Join(" ", i.SrlNbr, i.ItemNumber, i.PWDescription, i.Description, i.PWHomeLocation, i.AWCLocation, i.Quantity)),
                     [Is].EquivalentTo({"SN1 A PW desc A Desc A HA P1 2", "SN1 B PW desc B Desc B HB P1 1"}))
     End Sub
 
