@@ -974,8 +974,8 @@ Public Class LLRPControl
 
           Case 1 : 'New entries in the event queue
 
-          ' 258 is WaitHandle.WaitTimeout: nothing happened for mWakeupInterval ms.
-          Case 258 'Timeout... Check to make sure the reader is connected
+          ' Nothing happened for mWakeupInterval ms.
+          Case WaitHandle.WaitTimeout 'Timeout... Check to make sure the reader is connected
             ' Uses a version query as a liveness probe. On failure the connection is dropped and
             ' the next pass reconnects and re-runs InitDevice.
             If (Not mLLRPComm.GetSupportedVersion(0, 0)) Then

@@ -238,33 +238,18 @@ Public Class PalletGroup
     End Sub
 
     Public Function ContainsTag(ByVal AWC96Tag As AWC96) As Boolean
-        Return Me.ContainsTag(DirectCast(AWC96Tag, EPCEncoding).GetHexStringFull)
+        Return Me.ContainsTag(AWC96Tag.GetHexStringFull)
     End Function
 
     Public Function ContainsTag(ByVal TagIdStr As String) As Boolean
-        Dim blnRet As Boolean = False
-
-        Dim iScanCount As Integer = 0
         ' A tag counts as already seen if it is in either the good list or the bad list, so a
         ' tag that was rejected once is also reported as a duplicate.
-        If Not Me.mTagList.Contains(TagIdStr) AndAlso Not Me.mBadTagList.ContainsKey(TagIdStr) Then
-            iScanCount = 0
-        Else
-            iScanCount = 1
-        End If
-
-        blnRet = (iScanCount <> 0)
-
-        Return blnRet
+        Return Me.mTagList.Contains(TagIdStr) OrElse Me.mBadTagList.ContainsKey(TagIdStr)
     End Function
 
     Public Function IsExpectedItem(ByVal ItemNumber As String) As Boolean
         'this function is used to determine of the item number is expected on the pallet.
-        Dim blnRet As Boolean = False
-
-        blnRet = Me.mPalletLineItems.ContainsKey(ItemNumber)
-
-        Return blnRet
+        Return Me.mPalletLineItems.ContainsKey(ItemNumber)
     End Function
 
     Public Function IsBadTag(ByVal TagIdStr As String) As Boolean
@@ -349,7 +334,7 @@ Public Class PalletGroup
 
         Dim blnIsDuplicate As Boolean
 
-        PortalTag = New PortalTagData(CType(NewTag.TagData, EPCglobal.TDS.EPCEncoding).GetHexStringFull, NewTag.TID)
+        PortalTag = New PortalTagData(NewTag.TagData.GetHexStringFull, NewTag.TID)
         ' Falls back to the TID when the EPC gives no hex ID, so the tag still has a key for
         ' the lists.
         If PortalTag.TagID = String.Empty Then
@@ -375,7 +360,7 @@ Public Class PalletGroup
                 If Me.mPalletLineItems.ContainsKey(ItemCode) Then
                     'only increment the scanned quantity when there is 
                     ' already a line item with the item number
-                    Dim pltItem As PalletLineItem = DirectCast(Me.mPalletLineItems(ItemCode), PalletLineItem)
+                    Dim pltItem As PalletLineItem = Me.mPalletLineItems(ItemCode)
                     pltItem.Scanned_Qty += 1
 
                     ' These setters append to the line's tag lists rather than replacing an
@@ -433,7 +418,7 @@ Public Class PalletGroup
             Return False
         End If
 
-        Dim strTagID As String = DirectCast(AWC96Tag, EPCEncoding).ToString
+        Dim strTagID As String = AWC96Tag.ToString
 
         If Not Me.mTagList.Contains(strTagID) Then
             Return False
@@ -529,7 +514,7 @@ Public Class PortalTagData
         AWCTag = TryCast(EPCData, AWC96)
 
         If AWCTag IsNot Nothing Then
-            TagID = DirectCast(AWCTag, EPCEncoding).GetHexStringFull()
+            TagID = AWCTag.GetHexStringFull()
             DisplayData = AWCTag.GetDisplayString
             ErrorCode = 0
         Else
@@ -773,7 +758,7 @@ Public Class PalletLineItem
                 blnReturnValue = True
             ElseIf Me.Expected_Qty < Me.Scanned_Qty Then
                 Dim iOverage As Integer = Me.Scanned_Qty - Me.Expected_Qty
-                If (New Decimal(iOverage)) <= App.Configuration.MaxOverage_Item Then
+                If iOverage <= App.Configuration.MaxOverage_Item Then
                     blnReturnValue = True
                 End If
             End If

@@ -81,12 +81,9 @@ Public Class clsDBManager
         Public Sub New()
         End Sub
         Public Shared Function GetRFID01_ByID(ByVal PalletID As String) As List(Of rwRFID01Items)
-            Dim strWhereClause As String = ""
             Dim RFIDList As New List(Of rwRFID01Items)
             Dim myDBParam As OdbcParameter       ' DB parameter object
-            Dim intParamIndex As Integer = -1       ' Used to track DB parameter index
             Dim myItem As rwRFID01Items = Nothing   ' Used to track item.
-            Dim strSelect As String = String.Empty      ' Used to track temporary select clause piece.
             ' The reader loop below maps fields by position 0 to 11. Adding or reordering columns
             ' here needs the Case indexes changed to match. Each row counts as quantity 1, and
             ' DISTINCT drops identical scan rows.
@@ -97,11 +94,9 @@ Public Class clsDBManager
                                                     " left Join FrnPrts on  VlcPrmFP.FrnPrtNbr=FrnPrts.FrnPrtNbr" & _
                                                     " WHERE SrlNbr = ? " & _
                                                     " order by crtdte, crttme desc"
-            Dim SelectVehiclesByVIN As String = String.Empty
             Dim myCmd As OdbcCommand = Nothing
             Try
-                SelectVehiclesByVIN = SelectSQLStm
-                myCmd = New OdbcCommand(SelectVehiclesByVIN, clsDBManager.Connection)
+                myCmd = New OdbcCommand(SelectSQLStm, clsDBManager.Connection)
                 myDBParam = myCmd.Parameters.Add("SrlNbr", OdbcType.VarChar)
                 ' Nothing is sent as an empty string, so the parameter always carries a value.
                 myDBParam.Value = If(PalletID, String.Empty)
@@ -180,19 +175,14 @@ Public Class clsDBManager
         ''' order does not matter and unknown columns are ignored.
         ''' </summary>
         Public Shared Function GetByPalletID(ByVal PalletID As String) As List(Of rwPalletItems)
-            Dim strWhereClause As String = ""
             Dim ItemList As New List(Of rwPalletItems)
             Dim myDBParam As OdbcParameter       ' DB parameter object
-            Dim intParamIndex As Integer = -1       ' Used to track DB parameter index
             Dim myItem As rwPalletItems = Nothing   ' Used to track item.
-            Dim strSelect As String = String.Empty      ' Used to track temporary select clause piece.
             Dim SelectSQLStm As String = "Select * from " & daPalletItems.TableName & _
                                                 " WHERE PalletID = ?"
-            Dim SelectVehiclesByVIN As String = String.Empty
             Dim myCmd As OdbcCommand = Nothing
             Try
-                SelectVehiclesByVIN = SelectSQLStm
-                myCmd = New OdbcCommand(SelectVehiclesByVIN, clsDBManager.Connection)
+                myCmd = New OdbcCommand(SelectSQLStm, clsDBManager.Connection)
                 myDBParam = myCmd.Parameters.Add("PalletID", OdbcType.VarChar)
                 myDBParam.Value = If(PalletID, String.Empty)
                 myCmd.Connection.Open()

@@ -276,8 +276,6 @@ Public Class frmMain2
             Me.Refresh()
             Application.DoEvents()
 
-            Dim FormName As String = My.Computer.Name
-
             IntelliLockLicense = New clsIntelliLockLicense()
             If IntelliLockLicense.CheckLicense(ErrorMsg) = False Then
                 IntelliLockLicense.DisplayHardwareKey()
@@ -722,11 +720,6 @@ Public Class frmMain2
                 Next
 
                 If badItemExists = False Then
-                    If aTag.DisplayData.Trim() = String.Empty Then
-                        Dim BlankTagNote As String = ""
-                    End If
-
-
                     If aTag.DisplayData <> String.Empty Then
                         dgvBadTags.Rows.Add(New String() {aTag.DisplayData})
                     End If
@@ -1207,7 +1200,6 @@ Public Class frmMain2
                 Dim OldRxSens As Double = App.Configuration.ReaderRxSens_dBm
 
                 Dim OldPalletIDMandatory As Boolean = App.Configuration.PalletID_IsMandatory
-                Dim ServerIP As String = App.Configuration.Zebra_Com
 
                 ' Save the old AWC96TagOptions
                 Dim AWC_MfrCode As Byte = App.Configuration.AWC96_MfrCode
@@ -1455,8 +1447,7 @@ Public Class frmMain2
             If btnPrint.Text = "Print" Then
 
 
-                Dim tag As String = String.Empty
-                PrintExceptionLabel(tag, False)
+                PrintExceptionLabel(String.Empty, False)
 
             Else
 
@@ -1735,7 +1726,7 @@ Public Class frmMain2
                         LogFailed = True
                         NorthernApex.Windows.Forms.BigMessageBox.Show( _
                         String.Format("Log Tag Observation failed for EPC={0}, adjust code to handle the error.", _
-                                      (epc1.GetHexStringFull)), _
+                                      epc1.GetHexStringFull), _
                         "Warning: Log Tag Observation failed", _
                         MessageBoxButtons.OK, MessageBoxIcon.None, _
                         MessageBoxDefaultButton.Button1, 0)
@@ -1764,7 +1755,6 @@ Public Class frmMain2
                 myOb.StationName = App.Configuration.StationName
                 myOb.GroupId = mPalletGroup.PalletID
                 myOb.TagId = badItem.EPCTag
-                myOb.TagId = badItem.EPCTag
                 myOb.Comment = "Error: Bad Tag Listing!"
 
                 ' Log the observation 
@@ -1774,7 +1764,7 @@ Public Class frmMain2
                     LogFailed = True
                     NorthernApex.Windows.Forms.BigMessageBox.Show( _
                     String.Format("Log Tag Observation failed for EPC={0}, adjust code to handle the error.", _
-                                  (badItem.EPCTag.GetHexStringFull)), _
+                                  badItem.EPCTag.GetHexStringFull), _
                     "Warning: Log Tag Observation failed", _
                     MessageBoxButtons.OK, MessageBoxIcon.None, _
                     MessageBoxDefaultButton.Button1, 0)

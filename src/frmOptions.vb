@@ -270,11 +270,11 @@ Partial Public Class frmOptions
                     Return
                 End If
                 ' The current password matched but the two new entries differ.
-                BigMessageBox.Show("", "", MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1, CType(0, MessageBoxOptions))
+                BigMessageBox.Show("", "", MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1, 0)
                 Return
             End If
             ' The current password did not match.
-            BigMessageBox.Show("", "", MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1, CType(0, MessageBoxOptions))
+            BigMessageBox.Show("", "", MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1, 0)
 
         Catch ex As Exception
             ' Log the exception.
@@ -302,16 +302,15 @@ Partial Public Class frmOptions
     Private Sub TestSqlConnection(connectionString As String)
 
         Try
-            Dim connStr As String = connectionString
             Try
                 Using conn As New SqlConnection()
-                    conn.ConnectionString = connStr
+                    conn.ConnectionString = connectionString
                     conn.Open()
                     conn.Close()
                 End Using
                 ' Only a connection that opened replaces the tested string. A failed test keeps
                 ' the previous one.
-                mFDBConnectionString = connStr
+                mFDBConnectionString = connectionString
                 MessageBox.Show("", "", MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
                 Return
 
@@ -368,7 +367,6 @@ Partial Public Class frmOptions
 
     Private Sub LoadConfigurations()
 
-        Dim ex As Exception
         Try
             mValidator.AddNotBlank(txtStationName, App.Configuration.StationName)
             ' NumericUpDown throws when given a value outside its Minimum/Maximum. The Catch then
@@ -402,7 +400,7 @@ Partial Public Class frmOptions
             mValidator.AddInteger(txtStationId, App.Configuration.AWC96_StationId, 0, 15, False, False)
             cboFilterValue.Text = CType(App.Configuration.AWC96_FilterValue, AWC96.FilterValues).ToString()
 
-        Catch ex
+        Catch ex As Exception
             ' Log the exception.
             AppLogger.LogMsg(LogLevel.Error, "", Me.Text, ex.Message & "   " & ex.ToString)
         End Try
@@ -462,7 +460,6 @@ Partial Public Class frmOptions
     ''' Page last shown through selectTab; used to skip reselecting the same page.
     ''' </summary>
     Private _pnlCurrent As TabPage
-    Private _formValidator As FormValidator
     ''' <summary>
     ''' Compared with the trimmed connection string text to detect a change before saving.
     ''' </summary>
@@ -850,8 +847,7 @@ Partial Public Class frmOptions
     Private Shared Function tsTo_m(ByVal tsIn As TimeSpan) As TimeSpan
         ' Days, seconds and milliseconds are all dropped, since only Hours and Minutes are copied:
         ' 1.02:30:45 becomes 02:30:00.
-        Dim ts As New TimeSpan(tsIn.Hours, tsIn.Minutes, 0)
-        Return ts
+        Return New TimeSpan(tsIn.Hours, tsIn.Minutes, 0)
     End Function
     ''' <summary>
     ''' Purpose: Increase the scan time
@@ -932,17 +928,17 @@ Partial Public Class frmOptions
 
                 If reply.Status = System.Net.NetworkInformation.IPStatus.Success Then
                     BigMessageBox.Show("Connection Success!", "Ok!",
-                    MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1, CType(0, MessageBoxOptions))
+                    MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1, 0)
                 Else
                     ' Any status other than Success, such as a timeout, lands here and shows the
                     ' reply text.
                     BigMessageBox.Show("Failed to get ping, " & reply.ToString(), "Ok!",
-                    MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1, CType(0, MessageBoxOptions))
+                    MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1, 0)
                 End If
             Catch ex As Exception
                 ' Exceptions thrown by Send, for example for an unresolvable host, are shown to
                 ' the user and also logged.
-                BigMessageBox.Show(ex.Message, "Failed to create SQL Connection", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1, CType(0, MessageBoxOptions))
+                BigMessageBox.Show(ex.Message, "Failed to create SQL Connection", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1, 0)
                 AppLogger.LogMsg(LogLevel.ERROR, "frmOptions.PingHost", New Object() {Me.Text, ex.Message & vbCrLf & ex.ToString()})
             End Try
         End If
