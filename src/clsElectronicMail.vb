@@ -143,13 +143,12 @@ Public Class clsElectronicMail
     Public Function SendEmail(ByVal pMsg As String) As Boolean
         Dim FromAddress As MailAddress
 
-        Dim mailAttachment As System.Net.Mail.Attachment
+        Dim mailAttachment As System.Net.Mail.Attachment = Nothing
 
         Try
             FromAddress = New MailAddress(pFromAddr)
 
             Dim ToAddresses As String() = ToAddr.Split(New Char() {";"c}, StringSplitOptions.RemoveEmptyEntries)
-            mailAttachment = Nothing
             ' An empty file name means no attachment. The Attachment constructor opens the file
             ' here, so a missing file fails before any message is built.
             If (pFileName <> "") Then
